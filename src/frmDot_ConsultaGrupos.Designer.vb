@@ -1,0 +1,254 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmDot_ConsultaGrupos
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms requiere el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms. 
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDot_ConsultaGrupos))
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.tbaPrincipal = New System.Windows.Forms.ToolBar
+        Me.ExhibeTodo = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.Insertar = New System.Windows.Forms.ToolBarButton
+        Me.Imprimir = New System.Windows.Forms.ToolBarButton
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtNombre = New System.Windows.Forms.TextBox
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grdGpo = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.xCve = New QuaneNix.DataGridTextBoxColumnNoActiveCell
+        Me.xDesc = New QuaneNix.DataGridTextBoxColumnNoActiveCell
+        Me.CtoVta = New QuaneNix.DataGridTextBoxColumnNoActiveCell
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdGpo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'tbaPrincipal
+        '
+        Me.tbaPrincipal.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton3, Me.ExhibeTodo, Me.ToolBarButton4, Me.Insertar, Me.ToolBarButton2, Me.Imprimir})
+        Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.ImageList = Me.imlToolBar
+        Me.tbaPrincipal.Location = New System.Drawing.Point(0, 0)
+        Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.ShowToolTips = True
+        Me.tbaPrincipal.Size = New System.Drawing.Size(504, 28)
+        Me.tbaPrincipal.TabIndex = 64
+        '
+        'ExhibeTodo
+        '
+        Me.ExhibeTodo.ImageIndex = 3
+        Me.ExhibeTodo.Name = "ExhibeTodo"
+        Me.ExhibeTodo.ToolTipText = "Exhibe Todo"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Insertar
+        '
+        Me.Insertar.ImageIndex = 2
+        Me.Insertar.Name = "Insertar"
+        Me.Insertar.ToolTipText = "Insertar"
+        '
+        'Imprimir
+        '
+        Me.Imprimir.ImageIndex = 1
+        Me.Imprimir.Name = "Imprimir"
+        Me.Imprimir.ToolTipText = "Imprimir"
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Location = New System.Drawing.Point(8, 24)
+        Me.txtNombre.MaxLength = 60
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(240, 20)
+        Me.txtNombre.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtNombre, "Descripción ")
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label2)
+        Me.GroupBox2.Controls.Add(Me.txtNombre)
+        Me.GroupBox2.Location = New System.Drawing.Point(240, 608)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(256, 48)
+        Me.GroupBox2.TabIndex = 63
+        Me.GroupBox2.TabStop = False
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(240, 16)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "Búsqueda por descripción"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Location = New System.Drawing.Point(8, 624)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(92, 32)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PicLogo.TabIndex = 65
+        Me.PicLogo.TabStop = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdGpo)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 32)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(488, 570)
+        Me.GroupBox1.TabIndex = 66
+        Me.GroupBox1.TabStop = False
+        '
+        'grdGpo
+        '
+        Me.grdGpo.CaptionForeColor = System.Drawing.Color.White
+        Me.grdGpo.DataMember = ""
+        Me.grdGpo.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdGpo.Location = New System.Drawing.Point(8, 8)
+        Me.grdGpo.Name = "grdGpo"
+        Me.grdGpo.ReadOnly = True
+        Me.grdGpo.Size = New System.Drawing.Size(472, 556)
+        Me.grdGpo.TabIndex = 57
+        Me.grdGpo.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.DataGrid = Me.grdGpo
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.xCve, Me.xDesc, Me.CtoVta})
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.MappingName = "grdGpo"
+        Me.DataGridTableStyle1.ReadOnly = True
+        '
+        'xCve
+        '
+        Me.xCve.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.xCve.Format = ""
+        Me.xCve.FormatInfo = Nothing
+        Me.xCve.HeaderText = "Clave"
+        Me.xCve.MappingName = "aCve"
+        Me.xCve.NullText = ""
+        Me.xCve.ReadOnly = True
+        Me.xCve.Width = 40
+        '
+        'xDesc
+        '
+        Me.xDesc.Format = ""
+        Me.xDesc.FormatInfo = Nothing
+        Me.xDesc.HeaderText = "           Descripción"
+        Me.xDesc.MappingName = "aDes"
+        Me.xDesc.NullText = ""
+        Me.xDesc.ReadOnly = True
+        Me.xDesc.Width = 345
+        '
+        'CtoVta
+        '
+        Me.CtoVta.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.CtoVta.Format = ""
+        Me.CtoVta.FormatInfo = Nothing
+        Me.CtoVta.HeaderText = "CV"
+        Me.CtoVta.MappingName = "aScv"
+        Me.CtoVta.NullText = ""
+        Me.CtoVta.Width = 30
+        '
+        'frmDot_ConsultaGrupos
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(504, 668)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.tbaPrincipal)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmDot_ConsultaGrupos"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema Diot - Consultar grupos"
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdGpo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ExhibeTodo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Insertar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As QuaneNix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As QuaneNix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents grdGpo As System.Windows.Forms.DataGrid
+    Friend WithEvents Cve As QuaneNix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc As QuaneNix.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents xCve As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents CtoVta As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents xDesc As DataGridTextBoxColumnNoActiveCell
+End Class
