@@ -44,14 +44,18 @@ Module modInicio
         Dim frmAno As New frmDot_AnoOperacion
         frmAno.ShowDialog()
         If modstrCnnBDOpe = "" Then Return False
-        modstrcnnBDCnt = Cadena_Conexion(modstrBDCnt)
-        modstrCnnBDDOT = Cadena_Conexion(modstrBDDOT)
-        Leer_Iva()
+        Conexiones_Ano()
         Return True
     End Function
 
+    Sub Conexiones_Ano()
+        modstrcnnBDCnt = Cadena_Conexion(modstrBDCnt)
+        modstrCnnBDDOT = Cadena_Conexion(modstrBDDOT)
+        Leer_Iva()
+    End Sub
+
     'Vector de opciones del usuario (SegOpciones)
-    Private Sub Leer_Opciones()
+    Sub Leer_Opciones()
         modOpciones = StrDup(100, "0")
         Dim cnnBDSEG As New SqlConnection(modstrCnnBDSEG)
         Dim cmdDatos As New SqlCommand("SELECT * FROM SegOpciones WHERE SegOpciones_ClaveUsuarioSistema = @Clave", cnnBDSEG)

@@ -1,0 +1,62 @@
+Imports System.Reflection
+
+''' <summary>
+''' Ayudas de las pruebas: prepara las conexiones como el arranque, oprime botones de la barra,
+''' cierra los mensajes (guardando su texto) y consulta la base.
+''' </summary>
+Public Module Comun
+    Public Mensajes As New List(Of String)
+    Public Respuesta As DialogResult = DialogResult.Yes
+    Private WithEvents tmrMensajes As Timer
+    Private bolListo As Boolean
+
+    Public Sub Prepara()
+        If tmrMensajes Is Nothing Then
+            tmrMensajes = New Timer With {.Interval = 100}
+            tmrMensajes.Start()
+        End If
+        Mensajes.Clear()
+        If bolListo Then Exit Sub
+        claseLicenciamiento.Leer_servidor()
+        modstrBDSEG = "BDSeg"
+        modstrCnnBDSEG = Cadena_Conexion(modstrBDSEG)
+        modstrBDCxp = "BDCxp"
+        modstrcnnBDCxp = Cadena_Conexion(modstrBDCxp)
+        modClaveUsuarioAcceso = "1"
+        modNombreUsuarioAcceso = "ADMINISTRADOR"
+        Dim frmAno As New frmDot_AnoOperacion
+        frmAno.Show()
+        frmAno.cmbAno.Text = "2026"
+        frmAno.btnAceptar.PerformClick()
+        Conexiones_Ano()
+        Leer_Opciones()
+        bolListo = True
+    End Sub
+
+    Private Sub tmrMensajes_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrMensajes.Tick
+        For Each frm As Form In New ArrayList(Application.OpenForms)
+            If frm.GetType.Name = "MessageBoxForm" Then
+                Mensajes.Add(CStr(frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
+                frm.DialogResult = Respuesta
+                frm.Close()
+            End If
+        Next
+    End Sub
+
+    'Oprime el botón intIndice de la barra tbaPrincipal del formulario
+    Public Sub Boton(ByVal frm As Form, ByVal intIndice As Integer)
+        Dim tba As ToolBar = frm.GetType.GetField("_tbaPrincipal", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+        frm.GetType.GetMethod("tbaPrincipal_ButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {tba, New ToolBarButtonClickEventArgs(tba.Buttons(intIndice))})
+    End Sub
+
+    'Primer valor de una consulta con parámetros @p0, @p1...
+    Public Function Valor(ByVal strCnn As String, ByVal strSql As String, ByVal ParamArray objValores() As Object) As Object
+        Using cnn As New SqlConnection(strCnn), cmd As New SqlCommand(strSql, cnn)
+            For intI As Integer = 0 To objValores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & intI, objValores(intI))
+            Next
+            cnn.Open()
+            Return cmd.ExecuteScalar
+        End Using
+    End Function
+End Module
