@@ -448,4 +448,16 @@ Public Class frmDot_AltaGrupo
         End Select
     End Sub
 
+    'Opciones para habilitar o inhabilitar controles, tipos de mensaje y errores de captura
+    Private Enum enmOpc
+        Inhabilitado = 0
+        Habilitado = 1
+    End Enum
+    Private Enum enmMensajes
+        msgBorra = 1
+        msgRelacion = 2
+    End Enum
+    Private Enum enmTipoMsg
+        msgRequiereInfo = 0
+    End Enum
 End Class
