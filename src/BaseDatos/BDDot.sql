@@ -64,7 +64,7 @@ CREATE TABLE DotSeguridad (
 );
 
 CREATE VIEW vwPai AS
-SELECT DotPai_Cve AS aCve, DotPai_Nom AS aNom FROM DotPai;
+SELECT DotPai_Cve AS aCve, DotPai_Nom AS aNom FROM DotPai ORDER BY 1;
 
 -- Every document with its net total (bases + VAT - withholdings; one of the national or import
 -- sets is zero), the invoice total (aTotDoc), the payments (aPag) and the balance (aSal) of its

@@ -118,23 +118,23 @@ CREATE TABLE OpeFacturas (
 );
 
 CREATE VIEW vwCiu AS
-SELECT OpeCiu_Cve AS aCve, OpeCiu_Ciu AS aCiu, OpeCiu_Edo AS aEdo, OpeCiu_Pai AS aPai FROM OpeCiu;
+SELECT OpeCiu_Cve AS aCve, OpeCiu_Ciu AS aCiu, OpeCiu_Edo AS aEdo, OpeCiu_Pai AS aPai FROM OpeCiu ORDER BY 1;
 
 CREATE VIEW vwGpo AS
-SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes, OpeGpo_Scv AS aScv FROM OpeGpo;
+SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes, OpeGpo_Scv AS aScv FROM OpeGpo ORDER BY 1;
 
 CREATE VIEW vwZon AS
-SELECT OpeZon_Cve AS aCve, OpeZon_Des AS aDes, OpeZon_Cta AS aCta, OpeZon_Nom AS aNom FROM OpeZon;
+SELECT OpeZon_Cve AS aCve, OpeZon_Des AS aDes, OpeZon_Cta AS aCta, OpeZon_Nom AS aNom FROM OpeZon ORDER BY 1;
 
 CREATE VIEW vwSel AS
-SELECT OpeSel_Clave AS aCve, OpeSel_Desc AS aDes FROM OpeSel;
+SELECT OpeSel_Clave AS aCve, OpeSel_Desc AS aDes FROM OpeSel ORDER BY 1;
 
 -- Groups for the income policy (all) and for the purchase policy (cost-of-sales groups).
 CREATE VIEW vwAci AS
-SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes FROM OpeGpo;
+SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes FROM OpeGpo ORDER BY 1;
 
 CREATE VIEW vwAcc AS
-SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes FROM OpeGpo WHERE OpeGpo_Scv = '1';
+SELECT OpeGpo_Clave AS aCve, OpeGpo_Desc AS aDes FROM OpeGpo WHERE OpeGpo_Scv = '1' ORDER BY 1;
 
 CREATE VIEW vwPrv AS
 SELECT p.OpePrv_Cve AS aCve, p.OpePrv_Rfc AS aRfc, p.OpePrv_Nom AS aNom, p.OpePrv_NomCom AS aNomCom,
@@ -144,7 +144,7 @@ SELECT p.OpePrv_Cve AS aCve, p.OpePrv_Rfc AS aRfc, p.OpePrv_Nom AS aNom, p.OpePr
        p.OpePrv_Gpo AS aGpo, p.OpePrv_Sel AS aSel, p.OpePrv_Zon AS aZon, p.OpePrv_Tte AS aTte,
        p.OpePrv_Top AS aTop, p.OpePrv_Pai AS aPai, p.OpePrv_Nac AS aNac, p.OpePrv_Dia AS aDia,
        p.OpePrv_Cre AS aCre
-FROM OpePrv p LEFT JOIN OpeCiu c ON c.OpeCiu_Cve = p.OpePrv_Ciu;
+FROM OpePrv p LEFT JOIN OpeCiu c ON c.OpeCiu_Cve = p.OpePrv_Ciu ORDER BY 1;
 
 -- aJpg is filled by the program with the picture file named in aImg.
 CREATE VIEW vwIns AS
