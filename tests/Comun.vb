@@ -16,7 +16,7 @@ Public Module Comun
             tmrMensajes.Start()
         End If
         Mensajes.Clear()
-        If bolListo Then Exit Sub
+        If bolListo AndAlso modAno = "2026" Then Exit Sub
         claseLicenciamiento.Leer_servidor()
         modstrBDSEG = "BDSeg"
         modstrCnnBDSEG = Cadena_Conexion(modstrBDSEG)
