@@ -1432,7 +1432,7 @@ Public Class frmDot_AltaCtaContab
                 davCec = dasCec.Tables("grdCen").DefaultView
                 grdCen.DataSource = davCec
 
-                If grdCen.CurrentRowIndex <> -1 Then
+                If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If
             End If

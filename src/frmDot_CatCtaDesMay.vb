@@ -124,7 +124,7 @@ Public Class frmDot_CatCtaDesMay
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdCuenta.DataSource = davCuenta
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
 
@@ -216,7 +216,7 @@ Public Class frmDot_CatCtaDesMay
                 davCuenta = New DataView
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 grdCuenta.DataSource = davCuenta
-                If grdCuenta.CurrentRowIndex <> -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

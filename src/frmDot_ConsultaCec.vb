@@ -98,7 +98,7 @@ Public Class frmDot_ConsultaCec
         Ejecuta_Proceso()
         grdCec.DataSource = davCec
         lblReg.Text = davCec.Count.ToString
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             grdCec.Select(0)
         End If
     End Sub
@@ -145,7 +145,7 @@ Public Class frmDot_ConsultaCec
                 davCec = New DataView
                 davCec = dasCec.Tables("grdCec").DefaultView
                 grdCec.DataSource = davCec
-                If grdCec.CurrentRowIndex <> -1 Then
+                If davCec.Count > 0 Then
                     grdCec.Select(0)
                 End If
             End If

@@ -126,9 +126,8 @@ Public Class frmDot_ConsultaCiudades
             dapCiudades.Fill(dasCiudades, "tblCiu")
             If Not dasCiudades Is Nothing Then
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
-                grdCiudades.TableStyles.Add(DataGridTableStyle1)
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
-                If grdCiudades.CurrentRowIndex <> -1 Then
+                If davCiudades.Count > 0 Then
                     grdCiudades.Select(0)
                 End If
             End If

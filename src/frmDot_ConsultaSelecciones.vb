@@ -121,7 +121,7 @@ Public Class frmDot_ConsultaSelecciones
     Private Sub Procesa_grid()
         Call Ejecuta_Proceso()
         grdSel.DataSource = davSel
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             grdSel.Select(0)
         End If
     End Sub
@@ -179,7 +179,7 @@ Public Class frmDot_ConsultaSelecciones
                 davSel = New DataView
                 davSel = dasSel.Tables("grdSel").DefaultView
                 grdSel.DataSource = davSel
-                If grdSel.CurrentRowIndex <> -1 Then
+                If davSel.Count > 0 Then
                     grdSel.Select(0)
                 End If
             End If

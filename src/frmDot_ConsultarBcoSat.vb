@@ -106,7 +106,7 @@ Public Class frmDot_ConsultarBcoSat
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         Me.grdGpo.DataSource = Me.davGpo
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Me.grdGpo.CurrentRowIndex = 0
             Me.grdGpo.Select(0)
         End If
@@ -168,7 +168,7 @@ Public Class frmDot_ConsultarBcoSat
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 Me.grdGpo.DataSource = Me.davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then
+                If davGpo.Count > 0 Then
                     Me.grdGpo.CurrentRowIndex = 0
                     Me.grdGpo.Select(0)
                 End If

@@ -132,7 +132,7 @@ Public Class frmDot_ConsultarCatMon
         lblReg.Text = davConc.Count.ToString
 
         'Seleciona el row 0
-        If grdConc.CurrentRowIndex <> -1 Then grdConc.Select(0)
+        If davConc.Count > 0 Then grdConc.Select(0)
     End Sub
 
     Private Sub Ejecuta_Filtro()
@@ -199,7 +199,7 @@ Public Class frmDot_ConsultarCatMon
                 grdConc.DataSource = davConc
 
                 'Seleciona el row 0
-                If grdConc.CurrentRowIndex <> -1 Then
+                If davConc.Count > 0 Then
                     grdConc.CurrentRowIndex = 0
                     grdConc.Select(0)
                 End If

@@ -97,7 +97,7 @@ Public Class frmDot_ConsultarCatSat
         Call Ejecuta_Filtro()
         Me.grdConc.DataSource = davConc
         Me.lblReg.Text = davConc.Count.ToString
-        If Me.grdConc.CurrentRowIndex <> -1 Then
+        If davConc.Count > 0 Then
             Me.grdConc.Select(0)
         End If
     End Sub
@@ -149,7 +149,7 @@ Public Class frmDot_ConsultarCatSat
                 davConc = New DataView
                 davConc = dasConc.Tables("grdConc").DefaultView
                 grdConc.DataSource = davConc
-                If Me.grdConc.CurrentRowIndex <> -1 Then
+                If davConc.Count > 0 Then
                     Me.grdConc.CurrentRowIndex = 0
                     Me.grdConc.Select(0)
                 End If

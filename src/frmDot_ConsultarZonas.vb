@@ -93,7 +93,7 @@ Public Class frmDot_ConsultarZonas
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             grdGpo.Select(0)
         End If
     End Sub
@@ -145,7 +145,7 @@ Public Class frmDot_ConsultarZonas
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 grdGpo.DataSource = davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then
+                If davGpo.Count > 0 Then
                     grdGpo.Select(0)
                 End If
             End If

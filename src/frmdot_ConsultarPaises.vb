@@ -93,7 +93,7 @@ Public Class frmDot_ConsultarPaises
         Ejecuta_Proceso()
         grdCiudades.DataSource = davCiudades
         ' Highlights the first match after each refilter and skips an empty result.
-        If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(0)
+        If davCiudades.Count > 0 Then grdCiudades.Select(0)
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -142,9 +142,8 @@ Public Class frmDot_ConsultarPaises
             dapCiudades.Fill(dasCiudades, "tblCiu")
             If dasCiudades IsNot Nothing Then
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
-                grdCiudades.TableStyles.Add(Me.DataGridTableStyle1)
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
-                If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(0)
+                If davCiudades.Count > 0 Then grdCiudades.Select(0)
             End If
         Catch excError As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
