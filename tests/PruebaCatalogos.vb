@@ -2,16 +2,23 @@
 ''' Catálogos: altas de ciudades, grupos, zonas, cuentas y centros de costo, y sus consultas.
 ''' </summary>
 Public Class PruebaCatalogos
-    Private Shared WithEvents tmrReporte As Timer
-    Private Shared strReporte As String
+    Private Shared WithEvents tmrDialogo As Timer
+    Private Shared tipDialogo As Type
+    Private Shared accDialogo As Action(Of Form)
 
-    'Cierra la ventana de reportes guardando sus parámetros y el número de renglones
-    Private Shared Sub tmrReporte_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrReporte.Tick
+    'Cuando se abra un diálogo del tipo dado, ejecuta la acción sobre él (y lo cierra si sigue abierto)
+    Private Shared Sub Al(ByVal tipForma As Type, ByVal accAccion As Action(Of Form))
+        tipDialogo = tipForma
+        accDialogo = accAccion
+        tmrDialogo = New Timer With {.Interval = 100, .Enabled = True}
+    End Sub
+
+    Private Shared Sub tmrDialogo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrDialogo.Tick
         For Each frm As Form In New ArrayList(Application.OpenForms)
-            If TypeOf frm Is frmDot_ImpReportes Then
-                Dim crv = CType(frm, frmDot_ImpReportes).CrystalReportViewer1
-                strReporte = crv.txtParametros.Text & vbCrLf & "Renglones: " & CType(crv.grdDatos.DataSource, DataTable).Rows.Count
-                frm.Close()
+            If frm.GetType Is tipDialogo AndAlso frm.Visible Then
+                tmrDialogo.Stop()
+                accDialogo(frm)
+                If Not frm.IsDisposed Then frm.Close()
             End If
         Next
     End Sub
@@ -25,7 +32,7 @@ Public Class PruebaCatalogos
         Return Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotSeguridad WHERE DotSeguridad_Actividad = @p0", strActividad)
     End Function
 
-    'Da de alta las cuentas (borra antes las que empiezan igual)
+    'Da de alta las cuentas (borra antes las que empiezan como la primera)
     Private Shared Sub Cuentas(ByVal ParamArray strClaves() As String)
         Valor(modstrcnnBDCnt, "DELETE FROM CntCat WHERE CntCat_Clave LIKE @p0", strClaves(0) & "%")
         For Each strClave As String In strClaves
@@ -37,6 +44,7 @@ Public Class PruebaCatalogos
     Public Sub Ciudad_alta_cambio_y_baja()
         Prepara()
         Valor(modstrCnnBDOpe, "DELETE FROM OpeCiu WHERE OpeCiu_Cve = 'C91'")
+        Dim intBitacora As Integer = Bitacora("Modificación: Ciudad, C91, Tepic, México")
         Dim frm As New frmDot_AltaCiudades
         frm.Show()
         frm.txtClaveCiudad.Text = "C91"
@@ -52,8 +60,8 @@ Public Class PruebaCatalogos
         frm.txtClaveCiudad.Text = "C91"
         Boton(frm, 13)
         Assert.Null(Valor(modstrCnnBDOpe, "SELECT OpeCiu_Ciu FROM OpeCiu WHERE OpeCiu_Cve = 'C91'"))
-        Assert.True(Bitacora("Modificación: Ciudad, C91, Tepic, México") > 0)
-        Assert.Empty(Mensajes.FindAll(Function(m) m.StartsWith("Error")))
+        Assert.Equal(intBitacora + 1, Bitacora("Modificación: Ciudad, C91, Tepic, México"))
+        Assert.Equal("Desea borrar el registro?", String.Join("|", Mensajes))
     End Sub
 
     <Fact>
@@ -80,7 +88,7 @@ Public Class PruebaCatalogos
     End Sub
 
     <Fact>
-    Public Sub Zona_alta_y_baja_rechazada_con_proveedor()
+    Public Sub Zona_alta_con_cuenta_y_baja_rechazada_con_proveedor()
         Prepara()
         Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '991'; DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9910'")
         Cuentas("9991", "9991 0001")
@@ -101,6 +109,47 @@ Public Class PruebaCatalogos
     End Sub
 
     <Fact>
+    Public Sub Consulta_de_zonas_regresa_la_clave_al_llamador()
+        Prepara()
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '992'; INSERT INTO OpeZon VALUES ('992', 'Zzona sur', NULL, NULL)")
+        Dim frm As New frmDot_AltaZona
+        frm.Show()
+        Al(GetType(frmDot_ConsultarZonas), Sub(f)
+                                               CType(f, frmDot_ConsultarZonas).txtNombre.Text = "Zzona"
+                                               Boton(f, 4)
+                                           End Sub)
+        Boton(frm, 2)
+        Assert.Equal("992 Zzona sur", frm.txtCve.Text & " " & frm.txtDesc.Text)
+        'Cerrar la consulta sin elegir no vuelve a traer la zona anterior
+        Boton(frm, 10)
+        Al(GetType(frmDot_ConsultarZonas), Sub(f) f.Close())
+        Boton(frm, 2)
+        Assert.Equal("", frm.txtCve.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Consulta_de_proveedores_filtra_e_imprime_con_grupo_y_seleccion()
+        Prepara()
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '993'; INSERT INTO OpeGpo (OpeGpo_Clave, OpeGpo_Desc) VALUES ('993', 'Fletes')")
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeSel WHERE OpeSel_Clave = '007'; INSERT INTO OpeSel VALUES ('007', 'Frecuentes')")
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve LIKE 'F993%'; INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Nom, OpePrv_Gpo, OpePrv_Sel) VALUES " &
+              "('F9931', 'Fletes del Norte', '993', '0000001'), ('F9932', 'Fletes del Sur', '993', '0000000'), ('F9933', 'Fletes Rápidos', '993', '0000001')")
+        Dim frm As New frmDot_ConsultaProveedores
+        frm.Show()
+        frm.txtGpo.Text = "993"
+        frm.txtSel.Text = "007"
+        frm.txtNombre.Text = "Fletes del"
+        Dim strReporte As String = ""
+        Al(GetType(frmDot_ImpReportes), Sub(f) strReporte = CType(f, frmDot_ImpReportes).CrystalReportViewer1.txtParametros.Text & "|" & CType(CType(f, frmDot_ImpReportes).CrystalReportViewer1.grdDatos.DataSource, DataTable).Rows(0)("aCve"))
+        frm.chkRepCom.Checked = True
+        Boton(frm, 6)
+        Assert.Equal("cyrProveedores2|NombreEmpresa: |Gpo: 993|NomGpo: Fletes|Sel: 007|NomSel: Frecuentes|F9931", strReporte.Replace(vbCrLf, "|"))
+        Assert.True(Bitacora("Reporte: Proveedores Completo") > 0)
+        Boton(frm, 4)
+        Assert.Equal("F9931", modClavePrv)
+    End Sub
+
+    <Fact>
     Public Sub Centro_de_costo_alta_y_baja()
         Prepara()
         Valor(modstrcnnBDCnt, "DELETE FROM CntCec WHERE CntCec_Clave = '091'")
@@ -118,17 +167,65 @@ Public Class PruebaCatalogos
     End Sub
 
     <Fact>
-    Public Sub Zonas_regresa_la_clave_e_imprime()
+    Public Sub Cuenta_alta_con_centros_de_costo_y_bajas_rechazadas()
         Prepara()
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '992'; INSERT INTO OpeZon VALUES ('992', 'Zzona sur', NULL, NULL)")
-        Dim frm As New frmDot_ConsultarZonas
+        Cuentas("8", "88")
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta LIKE '88%'; DELETE FROM CntCec WHERE CntCec_Clave IN ('002', '012')")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('002', 'Ventas'), ('012', 'Planta')")
+        Dim frm As New frmDot_AltaCtaContab
         frm.Show()
-        frm.txtNombre.Text = "Zzona"
-        If tmrReporte Is Nothing Then tmrReporte = New Timer With {.Interval = 100, .Enabled = True}
-        Boton(frm, 6)
-        Assert.Contains("cyrZonas", strReporte)
-        Assert.Contains("Renglones: 1", strReporte)
-        Boton(frm, 4)
-        Assert.Equal("992", modClaveZon)
+        frm.txtCc1.Text = "8801"
+        Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
+        'Centros de costo: el 12 en la asignación y el 2 en la cuadrícula de la cuenta
+        Al(GetType(frmDot_AsignarCec), Sub(f)
+                                           Dim lst As CheckedListBox = CType(f, frmDot_AsignarCec).lstCec
+                                           lst.SetItemChecked(lst.FindString("012"), True)
+                                           Boton(f, 1)
+                                       End Sub)
+        Boton(frm, 19)
+        frm.CheckBox2.Checked = True
+        frm.txtCodAgr.Text = "102.01"
+        frm.txtDesc.Text = "Bancos"
+        frm.cmbNat.SelectedIndex = 1
+        Boton(frm, 8)
+        Assert.Equal("Bancos 0 1 102.01 N", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre || ' ' || CntCat_Tip || ' ' || CntCat_Nat || ' ' || CntCat_CodAgr || ' ' || CntCat_Uuid FROM CntCat WHERE CntCat_Clave = '8801'"))
+        Assert.Equal("010000000001", Valor(modstrcnnBDCnt, "SELECT left(CntCat_Cen, 12) FROM CntCat WHERE CntCat_Clave = '8801'"))
+        frm.txtCc1.Text = "8801"
+        frm.txtCc2.Text = "0001"
+        Tecla(frm, "txtCc3_KeyDown", Keys.Enter)
+        frm.txtCodAgr.Text = "102.01"
+        frm.txtDesc.Text = "Banco uno"
+        Boton(frm, 8)
+        Assert.Equal("Banco uno", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave = '8801 0001'"))
+        Assert.Empty(Mensajes)
+        frm.txtCc1.Text = "8801"
+        Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
+        Boton(frm, 12)
+        Assert.Contains("Tiene subcuentas", String.Join("|", Mensajes))
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCdx (CntCdx_Cta, CntCdx_Car) VALUES ('8801 0001', 10)")
+        frm.txtCc1.Text = "8801"
+        frm.txtCc2.Text = "0001"
+        Tecla(frm, "txtCc3_KeyDown", Keys.Enter)
+        Boton(frm, 12)
+        Assert.Contains("Tiene movimientos en cardex", String.Join("|", Mensajes))
+        Assert.Equal(2L, Valor(modstrcnnBDCnt, "SELECT COUNT(*) FROM CntCat WHERE CntCat_Clave LIKE '8801%'"))
+    End Sub
+
+    <Fact>
+    Public Sub Cuenta_copia_codigo_sat_naturaleza_tipo_y_uuid_a_sus_niveles_inferiores()
+        Prepara()
+        Cuentas("7", "77", "7701", "7701 0001", "7701 0001 0001", "7702")
+        Dim frm As New frmDot_AltaCtaContab
+        frm.Show()
+        frm.txtCc1.Text = "7701"
+        Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
+        frm.txtCodAgr.Text = "201.01"
+        frm.cmbTip.SelectedIndex = 1
+        frm.cmbNat.SelectedIndex = 1
+        frm.cmbStaUuid.SelectedIndex = 1
+        frm.btnGrabarNivInf.PerformClick()
+        frm.btnGrabarNivInfUuid.PerformClick()
+        Assert.Equal("7701 201.01 1 1 S,7701 0001 201.01 1 1 S,7701 0001 0001 201.01 1 1 S,7702 - - - -",
+                     Valor(modstrcnnBDCnt, "SELECT string_agg(CntCat_Clave || ' ' || coalesce(CntCat_CodAgr, '-') || ' ' || coalesce(CntCat_Tip, '-') || ' ' || coalesce(CntCat_Nat, '-') || ' ' || coalesce(CntCat_Uuid, '-'), ',' ORDER BY CntCat_Clave) FROM CntCat WHERE CntCat_Clave LIKE '770%'"))
     End Sub
 End Class
