@@ -106,6 +106,14 @@ Public Class PruebaCatalogos
         Assert.Contains("Ya que está asignada a un proveedor", String.Join("|", Mensajes))
         Assert.NotNull(Valor(modstrCnnBDOpe, "SELECT OpeZon_Des FROM OpeZon WHERE OpeZon_Cve = '991'"))
         Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9910'")
+        'La alta de cuentas desde la zona depende de la opción 52 del usuario
+        Assert.True(frm.mnuAltCtaContab.Enabled)
+        modOpciones = StrDup(100, "1")
+        Mid(modOpciones, 52, 1) = "0"
+        Dim frmSinOpcion As New frmDot_AltaZona
+        frmSinOpcion.Show()
+        Leer_Opciones()
+        Assert.False(frmSinOpcion.mnuAltCtaContab.Enabled)
     End Sub
 
     <Fact>
@@ -209,6 +217,10 @@ Public Class PruebaCatalogos
         Boton(frm, 12)
         Assert.Contains("Tiene movimientos en cardex", String.Join("|", Mensajes))
         Assert.Equal(2L, Valor(modstrcnnBDCnt, "SELECT COUNT(*) FROM CntCat WHERE CntCat_Clave LIKE '8801%'"))
+        'Sin la cuenta del nivel superior no hay alta
+        frm.txtCc1.Text = "8901"
+        Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
+        Assert.Contains("No existe la estructura jerárquica", String.Join("|", Mensajes))
     End Sub
 
     <Fact>
