@@ -10,19 +10,19 @@ Partial Public Class frmDot_Factura
 
 #End Region
 #Region "Variables"
-    Private cnnBDCnt As SqlConnection
-    Private cnnBDCnt2 As SqlConnection
-    Private cnnBDCntNomCta As SqlConnection
+    Private cnnBDCnt As New SqlConnection
+    Private cnnBDCnt2 As New SqlConnection
+    Private cnnBDCntNomCta As New SqlConnection
 
-    Private cmdNomCta As SqlCommand
+    Private cmdNomCta As New SqlCommand
 
-    Private dapCuenta As SqlDataAdapter
-    Private cmdCuenta As SqlCommand
+    Private dapCuenta As New SqlDataAdapter
+    Private cmdCuenta As New SqlCommand
     Private darCuenta As SqlDataReader
     Private strCuenta As String
 
-    Private dapNivInf As SqlDataAdapter
-    Private cmdNivInf As SqlCommand
+    Private dapNivInf As New SqlDataAdapter
+    Private cmdNivInf As New SqlCommand
     Private darNivInf As SqlDataReader
     Private strNivInf As String
 

@@ -2,6 +2,15 @@ Partial Class frmDot_Factura
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents txtPrv As System.Windows.Forms.TextBox
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents fraCtaContab As System.Windows.Forms.GroupBox
     Friend WithEvents fraCta2 As System.Windows.Forms.GroupBox

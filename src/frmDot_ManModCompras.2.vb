@@ -5,8 +5,8 @@ Partial Public Class frmDot_ManModCompras
 
     Private Sub frmCom_AltaDiot_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Call clase_ExhibeLogo()
-        PicLogo.Image = clase_imgLogo
+        Call claExhibeLogo.clase_ExhibeLogo()
+        PicLogo.Image = claExhibeLogo.clase_imgLogo
 
         Call Inicializa_CamposTxt()
         Call ActivarInactivar_controles(False)

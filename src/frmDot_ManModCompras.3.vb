@@ -11,11 +11,35 @@ Partial Public Class frmDot_ManModCompras
     Inherits System.Windows.Forms.Form
 
     '------------------ Declaración de variables para el acceso a datos
-    Dim cnnBDDot As SqlClient.SqlConnection
-    Dim dapDot As SqlClient.SqlDataAdapter
+    Dim cnnBDDot As New SqlClient.SqlConnection
+    Dim dapDot As New SqlClient.SqlDataAdapter
+    Dim cnnBDDotDoc As New SqlClient.SqlConnection
+    Dim dapDoc As New SqlClient.SqlDataAdapter
+    Dim cmdDoc As New SqlClient.SqlCommand
+    Dim darDoc As SqlClient.SqlDataReader
+    Dim cnnBDDotPag As New SqlClient.SqlConnection
+    Dim dapPag As New SqlClient.SqlDataAdapter
+    Dim cmdPag As New SqlClient.SqlCommand
+    Dim dasPag As New DataSet
+    Dim datPag As New DataTable
+    Dim davPag As New DataView
+    Dim cnnBDOpe As New SqlClient.SqlConnection
+    Dim dapProv As New SqlClient.SqlDataAdapter
+    Dim cmdProv As New SqlClient.SqlCommand
+    Dim darProv As SqlClient.SqlDataReader
+    Dim cmdDatos As New SqlClient.SqlCommand
     '------------------ Otras declaraciones
     Dim strDot As String        'Cadena de qryDot
     Dim strDatos As String      'Cadena para la BDOperador
+    Dim strDoc As String        'Cadena de DotDoc (documento)
+    Dim strPag As String        'Cadena de DotDoc (pagos)
+    Dim strProv As String       'Cadena de OpePrv
+    Dim strErp As String        'Origen del documento (DOT, COM, CXP)
+    Dim Respuesta As DialogResult
+    Dim bolExistePag As Boolean
+    Dim bolBanEx As Boolean     'Conserva los montos a tasa 0% y exentos al recalcular
+    Dim decTot As Decimal       'Monto de la operación
+    Dim decTotTot As Decimal    'Total calculado
     Dim strClave As String
     Dim strNomSvr As String
     Dim strTip As String
@@ -59,6 +83,7 @@ Partial Public Class frmDot_ManModCompras
     '------------------ Definición de variables Generales
     Dim strCvePol As String
     Dim claLic As claseLicenciamiento
+    Dim claExhibeLogo As New claseExhibeLogo
     Private Sub Define_conexion()
 
         claLic.Leer_servidor()

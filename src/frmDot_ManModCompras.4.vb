@@ -187,14 +187,14 @@ Partial Public Class frmDot_ManModCompras
                     End If
 
                     Try
-                        decIvaRet = CDec(darDoc.GetDecimal(16))
+                        decIvaRet = CDec(darDoc.GetDecimal(21))
                     Catch exc As Exception
                         decIvaRet = CDec(0)
                     End Try
                     txtIvaRet.Text = Format(decIvaRet, "#,##0.00")
 
                     Try
-                        decOtrRet = CDec(darDoc.GetDecimal(16))
+                        decOtrRet = CDec(darDoc.GetDecimal(22))
                     Catch exc As Exception
                         decOtrRet = CDec(0)
                     End Try
