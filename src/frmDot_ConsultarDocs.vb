@@ -145,8 +145,8 @@ Public Class frmDot_ConsultarDocs
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
         ' Cleared so that closing the form without choosing a row leaves the caller with an empty
-        ' key.
-        modClaveDot = ""
+        ' document key (modClaveDoc, which the callers read).
+        modClaveDoc = ""
         ' bLoad is still True here, so the month and date handlers skip their reloads while the
         ' filters are reset.
         Inicializar_filtros()
