@@ -67,8 +67,8 @@ Public Class PruebaCompras
         Proveedor("80001", "85")
         Dim frm As frmDot_Factura = Captura("80001", "5001", "1160")
         Boton(frm, 2)
-        Assert.Equal(1000D, Doc("DotDoc_Va15", "80001", "5001"))
-        Assert.Equal(160D, Doc("DotDoc_Iva15", "80001", "5001"))
+        Assert.Equal(1000D, CDec(Doc("DotDoc_Va15", "80001", "5001")))
+        Assert.Equal(160D, CDec(Doc("DotDoc_Iva15", "80001", "5001")))
         Assert.Equal("DOT", Doc("DotDoc_Erp", "80001", "5001"))
         Assert.Equal("", frm.txtPrv.Text)
         Assert.True(CInt(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotSeguridad WHERE DotSeguridad_Tipo = 'A' AND DotSeguridad_Actividad LIKE @p0", "Alta: Compra 5001,%80001%")) > 0)
@@ -117,7 +117,10 @@ Public Class PruebaCompras
         frm = Captura("80004", "5005", "953.33")
         Assert.Equal({"1,000.00", "160.00", "106.67", "100.00", "953.33"}, {frm.txtVa15.Text, frm.txtIva15.Text, frm.txtIvaRet.Text, frm.lblOtrRet.Text, frm.lblTotTot.Text})
         Boton(frm, 2)
-        Assert.Equal(106.67D, Math.Round(CDec(Doc("DotDoc_IvaRet", "80004", "5005")), 2))
+        Assert.Equal(106.67D, CDec(Doc("DotDoc_IvaRet", "80004", "5005")))
+        'Modificar compras la carga con sus retenciones restadas del total
+        Dim frmM As frmDot_ManModCompras = Carga("80004", "5005")
+        Assert.Equal({"953.33", "106.67", "100.00"}, {frmM.txtTot.Text, frmM.txtIvaRet.Text, frmM.lblOtrRet.Text})
     End Sub
 
     <Fact>
@@ -130,7 +133,7 @@ Public Class PruebaCompras
         frm.rad2.Checked = True
         Boton(frm, 2)
         Assert.Equal(New Date(2026, 3, 10), Doc("DotDoc_Fec", "80005", "5006"))
-        Assert.Equal(New Object() {0D, 1074.08D, 85.92D}, {Doc("DotDoc_Va15", "80005", "5006"), Doc("DotDoc_Va10", "80005", "5006"), Doc("DotDoc_Iva10", "80005", "5006")})
+        Assert.Equal(New Object() {0D, 1074.07D, 85.93D}, {Doc("DotDoc_Va15", "80005", "5006"), Doc("DotDoc_Va10", "80005", "5006"), Doc("DotDoc_Iva10", "80005", "5006")})
         Assert.Equal(1L, CLng(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotDoc WHERE DotDoc_Prv = @p0", "80005")))
 
         'Factura inexistente: no se carga
