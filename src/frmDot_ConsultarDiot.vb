@@ -242,13 +242,13 @@ End Sub
 ''' too.
 ''' </summary>
 Private Sub grddot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDot.Click, grdDot.CurrentCellChanged
-	If grdDot.CurrentRowIndex <> -1 Then
+	If davDot.Count > 0 Then
            grdDot.Select(grdDot.CurrentRowIndex)
        End If
 End Sub
 
 Private Sub grddot_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDot.DoubleClick
-	If grdDot.CurrentRowIndex <> -1 Then
+	If davDot.Count > 0 Then
            Asigna_campos()
 		Me.Close()
 	End If
@@ -620,7 +620,7 @@ Private Sub Procesa_grid()
 	Ejecuta_Proceso()
 	grdDot.DataSource = davDot
 	' The first row is selected only when the view has rows.
-	If grdDot.CurrentRowIndex <> -1 Then
+	If davDot.Count > 0 Then
            grdDot.Select(0)
        End If
    End Sub
@@ -683,7 +683,7 @@ Private Sub Exhibe_grid()
 			davDot = New DataView
 			davDot = dasDot.Tables("tabDot").DefaultView
                grdDot.DataSource = davDot
-			If grdDot.CurrentRowIndex <> -1 Then
+			If davDot.Count > 0 Then
                    grdDot.Select(0)
                End If
 		End If

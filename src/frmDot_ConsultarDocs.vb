@@ -251,13 +251,13 @@ Public Class frmDot_ConsultarDocs
     ''' Asigna_campos reads.
     ''' </summary>
     Private Sub grddot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDot.Click, grdDot.CurrentCellChanged
-        If grdDot.CurrentRowIndex <> -1 Then
+        If davDot.Count > 0 Then
             grdDot.Select(grdDot.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grddot_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDot.DoubleClick
-        If grdDot.CurrentRowIndex = -1 Then
+        If davDot.Count = 0 Then
         Else
             Asigna_campos()
             Me.Close()
@@ -439,7 +439,7 @@ Public Class frmDot_ConsultarDocs
             Next
         End If
         lblTotal.Text = Format(decSal, "#,##0.00").ToString
-        If grdDot.CurrentRowIndex = -1 Then
+        If davDot.Count = 0 Then
         Else
             grdDot.Select(0)
         End If
@@ -529,7 +529,7 @@ Public Class frmDot_ConsultarDocs
                 davDot = New DataView
                 davDot = dasDot.Tables("tabDot").DefaultView
                 grdDot.DataSource = davDot
-                If grdDot.CurrentRowIndex = -1 Then
+                If davDot.Count = 0 Then
                 Else
                     grdDot.Select(0)
                 End If

@@ -124,17 +124,18 @@ Public Class PruebaCompras
     End Sub
 
     <Fact>
-    Public Sub Modificar_compra_cambia_fecha_y_tasa()
+    Public Sub Modificar_compra_cambia_la_fecha()
         Proveedor("80005", "85")
         Boton(Captura("80005", "5006", "1160"), 2)
         Dim frm As frmDot_ManModCompras = Carga("80005", "5006")
         Assert.Equal({"1,160.00", "1,000.00"}, {frm.txtTot.Text, frm.txtVa15.Text})
+        Assert.False(frm.txtTot.Enabled Or frm.GroupBox5.Enabled Or frm.GroupBox9.Enabled)
         frm.dtpFec.Value = New Date(2026, 3, 10)
-        frm.rad2.Checked = True
         Boton(frm, 2)
         Assert.Equal(New Date(2026, 3, 10), Doc("DotDoc_Fec", "80005", "5006"))
-        Assert.Equal(New Object() {0D, 1074.07D, 85.93D}, {Doc("DotDoc_Va15", "80005", "5006"), Doc("DotDoc_Va10", "80005", "5006"), Doc("DotDoc_Iva10", "80005", "5006")})
+        Assert.Equal(1000D, CDec(Doc("DotDoc_Va15", "80005", "5006")))
         Assert.Equal(1L, CLng(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotDoc WHERE DotDoc_Prv = @p0", "80005")))
+        Assert.True(CInt(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotSeguridad WHERE DotSeguridad_Tipo = 'M' AND DotSeguridad_Actividad LIKE @p0", "Modificacion: Compra 5006,%80005%")) > 0)
 
         'Factura inexistente: no se carga
         frm = Carga("80005", "9999")
@@ -185,6 +186,19 @@ Public Class PruebaCompras
         frm.mnuConDoc.PerformClick()
         Assert.Equal("", frm.txtFac.Text)
         Assert.Equal("No existe el documento", frm.ErrorProv.GetError(frm.txtFac))
+
+        'Proveedor sin facturas: la lista vacía abre y cierra sin error
+        Proveedor("80010", "85")
+        frm = New frmDot_ManModCompras
+        frm.Show()
+        frm.txtPrv.Text = "80010"
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              intRenglones = CType(frmC.grdDot.DataSource, DataView).Count
+                                              frmC.Close()
+                                          End Sub)
+        frm.mnuConDoc.PerformClick()
+        Assert.Equal(0, intRenglones)
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact>
