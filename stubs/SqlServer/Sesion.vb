@@ -157,15 +157,21 @@ Class Sesion
         Next
         base = Cadena(68)
         If base = "" Then base = "postgres"
-        Log($"login {usuario} database {base}")
+        Log($"login {usuario} database {base} TDS {BitConverter.ToUInt32(d, 4):X8}")
         If Not usuario.Equals("sa", StringComparison.OrdinalIgnoreCase) OrElse Encoding.Unicode.GetString(pw) <> Clave Then
             Fallo(18456, 14, $"Login failed for user '{usuario}'.") : Done(&HFD, 2, 0, 0) : Envia(True)
             Return False
         End If
         Try
             pg = Conexion(base)
-        Catch ex As PostgresException When ex.SqlState = "3D000"
-            Fallo(4060, 11, $"Cannot open database ""{base}"" requested by the login. The login failed.") : Done(&HFD, 2, 0, 0) : Envia(True)
+        Catch ex As Exception
+            If TypeOf ex Is PostgresException AndAlso CType(ex, PostgresException).SqlState = "3D000" Then
+                Fallo(4060, 11, $"Cannot open database ""{base}"" requested by the login. The login failed.")
+            Else
+                Fallo(50000, 20, "PostgreSQL: " & ex.Message)
+            End If
+            Log("refused: " & ex.Message)
+            Done(&HFD, 2, 0, 0) : Envia(True)
             Return False
         End Try
         EnvChange(1, base, "master")
