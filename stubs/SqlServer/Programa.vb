@@ -38,7 +38,11 @@ Module Programa
             If Not anos.Contains(a) Then anos.Add(a)
         Next
         Dim esquemas = Path.GetFullPath(Path.Combine(dir, If(cfg.ContainsKey("Esquemas"), cfg("Esquemas"), ".")))
-        CreaBases(esquemas, licencia, anos)
+        Try
+            CreaBases(esquemas, licencia, anos)
+        Catch ex As Exception
+            Console.WriteLine("PostgreSQL: " & ex.Message) : Environment.Exit(1)
+        End Try
 
         Dim l As New TcpListener(IPAddress.Loopback, Puerto)
         l.Start()
@@ -55,7 +59,9 @@ Module Programa
     End Sub
 
     Function Conexion(base As String) As NpgsqlConnection
-        Dim b As New NpgsqlConnectionStringBuilder(PgBase) With {.Database = base}
+        ' No Npgsql pool: each PostgreSQL session lives as long as its TDS connection, so idle
+        ' connections never keep a database from being dropped.
+        Dim b As New NpgsqlConnectionStringBuilder(PgBase) With {.Database = base, .Pooling = False}
         Dim c As New NpgsqlConnection(b.ConnectionString)
         c.Open()
         Return c
