@@ -302,7 +302,8 @@ Class Sesion
         For i = 0 To sentencias.Count - 1
             Dim mas = If(rpc OrElse i < sentencias.Count - 1, 1, 0)
             Dim s = Traduce(sentencias(i))
-            Log(s & If(pars IsNot Nothing AndAlso pars.Count > 0, "  -- " & String.Join(", ", pars.Select(Function(x) x.ParameterName & "=" & If(x.Value Is DBNull.Value, "NULL", x.Value.ToString))), ""))
+            Dim linea = s & If(pars IsNot Nothing AndAlso pars.Count > 0, "  -- " & String.Join(", ", pars.Select(Function(x) x.ParameterName & "=" & If(x.Value Is DBNull.Value, "NULL", x.Value.ToString))), "")
+            Log(If(linea.Length > 400, linea.Substring(0, 400) & "...", linea).Replace(vbCr, " ").Replace(vbLf, " "))
             Try
                 Dim m = Regex.Match(s, "^DBCC\s+CHECKIDENT\s*\(\s*'?\[?(\w+)\]?'?\s*,\s*RESEED\s*,\s*(-?\d+)\s*\)$", RegexOptions.IgnoreCase)
                 If m.Success Then
