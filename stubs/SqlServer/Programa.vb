@@ -1,4 +1,7 @@
 ' Stand-in for Microsoft SQL Server (TDS server that forwards to PostgreSQL).
+' Start: dotnet run --project stubs/SqlServer -- [years...]   (settings in SqlServer.ini beside
+' this file: Puerto, Password (for sa), Postgres (Npgsql connection string), Esquemas (folder of the
+' schema scripts, relative to the ini), Licencia, Anos). One log line per connection and statement.
 ' Programa: settings, creation of the databases from src/BaseDatos, the listener,
 ' the lower->original name map and the few T-SQL rewrites the program needs.
 Imports System.IO
