@@ -18,6 +18,7 @@ Public Class frmDot_Menu
         mnuUtilerias.MenuItems.Add("&Salir", Sub() Close())
         Menu = mnuPrincipal
         Text = "Sistema Diot"
+        Size = New Size(800, 600)
         WindowState = FormWindowState.Maximized
     End Sub
 

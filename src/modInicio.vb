@@ -15,7 +15,8 @@ Module modInicio
         frmAcceso.ShowDialog()
         If modPassword <> "True" Then Exit Sub
 
-        'Año de operación
+        'Año de operación (por omisión, el actual)
+        modAno = CStr(Today.Year)
         If Not Selecciona_Ano() Then Exit Sub
         Leer_Opciones()
 
@@ -28,8 +29,7 @@ Module modInicio
         strTipo = "S"
         strActividad = "Salida del sistema"
         Registra_seguridad()
-        Dim frmFin As New frmDot_Fin
-        frmFin.ShowDialog()
+        Application.Run(New frmDot_Fin)
     End Sub
 
     Function Cadena_Conexion(ByVal strBase As String) As String
