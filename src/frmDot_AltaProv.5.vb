@@ -109,6 +109,8 @@ Partial Public Class frmDot_AltaProv
                  " ,OpePrv_CC = " & PreparaStr(txtCC.Text.Trim) & _
                  " ,OpePrv_BcoSat = " & PreparaStr(txtCveSat.Text.Trim) & _
                  " ,OpePrv_CtaBanSat = " & PreparaStr(txtCtaBan.Text.Trim) & _
+                 " ,OpePrv_Ct3 = " & PreparaStr(strCtaCompEuro) & _
+                 " ,OpePrv_Ct3Nom = " & PreparaStr(strDescCompEuro) & _
                  " WHERE OpePrv_Cve = " & PreparaStr(strClave)
                 dapProveedores.UpdateCommand = New SqlClient.SqlCommand(strProveedores, cnnBDOpe)
                 strDatos = strProveedores

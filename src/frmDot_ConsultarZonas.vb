@@ -25,7 +25,7 @@ Public Class frmDot_ConsultarZonas
     Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
-        modClaveGpo = ""
+        modClaveZon = ""
         Inicializar_filtros()
         Exhibe_grid()
         Tool_tips()
