@@ -240,14 +240,14 @@ Partial Public Class frmDot_AltaProv
 
     Private Sub grdSel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSel.Click
 
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             grdSel.Select(grdSel.CurrentRowIndex)
         End If
 
     End Sub
 
     Private Sub grdSel_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSel.DoubleClick
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             ' The aCve of the clicked row is used directly as an index into ctrlSel. The check
             ' against intMax keeps the index inside the array. A non-numeric aCve gives Val 0.
             strSel = davSel.Item(grdSel.CurrentRowIndex).Item("aCve").ToString.Trim

@@ -30,8 +30,8 @@ Partial Public Class frmDot_AltaProv
 
                 'Establecemos las propiedades del grid
                 grdSel.DataSource = davSel    'Montamos el control
-                'Seleccionamos la primer línea.
-                If grdSel.CurrentRowIndex <> -1 Then grdSel.Select(0)
+                'Seleccionamos la primer línea (si hay; en Mono un grid vacío da CurrentRowIndex 0, no -1).
+                If davSel.Count > 0 Then grdSel.Select(0)
             End If
 
         Catch myErr As Exception
@@ -68,7 +68,7 @@ Partial Public Class frmDot_AltaProv
                 'Establecemos las propiedades del grid
                 grdSel.DataSource = davSel    'Montamos el control
                 'Seleccionamos la primer línea.
-                If grdSel.CurrentRowIndex <> -1 Then grdSel.Select(0)
+                If davSel.Count > 0 Then grdSel.Select(0)
             End If
 
         Catch myErr As Exception
