@@ -55,6 +55,7 @@ Partial Public Class frmDot_AltaProv
                 End Try
 
             Case 4
+                Asignar_VecSel() 'Las diez casillas pasan al vector antes de editarlo completo
                 Dim frmDot_AsignarSel As New frmDot_AsignarSel
                 frmDot_AsignarSel.ShowDialog()
                 Exhibe_grid()
