@@ -109,13 +109,13 @@ Public Class frmDot_CatCtaDesMay
     End Sub
 
     Private Sub grdCuenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCuenta.Click, grdCuenta.CurrentCellChanged
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(grdCuenta.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdCuenta_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdCuenta.DoubleClick
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -124,7 +124,7 @@ Public Class frmDot_CatCtaDesMay
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdCuenta.DataSource = davCuenta
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
 
@@ -216,7 +216,7 @@ Public Class frmDot_CatCtaDesMay
                 davCuenta = New DataView
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 grdCuenta.DataSource = davCuenta
-                If grdCuenta.CurrentRowIndex <> -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

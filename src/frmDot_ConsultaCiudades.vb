@@ -77,16 +77,16 @@ Public Class frmDot_ConsultaCiudades
     End Sub
 
     ''' <summary>
-    ''' Handles both Click and DoubleClick and highlights the whole current row. CurrentRowIndex is
-    ''' -1 when the grid has no rows.
+    ''' Handles both Click and DoubleClick and highlights the whole current row. The view is empty
+    ''' when the grid has no rows (Mono gives CurrentRowIndex 0, not -1, on an empty grid).
     ''' </summary>
     Private Sub grdCiudades_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick, grdCiudades.Click
-        If grdCiudades.CurrentRowIndex <> -1 Then
+        If davCiudades.Count > 0 Then
             grdCiudades.Select(grdCiudades.CurrentRowIndex)
         End If
     End Sub
     Private Sub grdCiudades_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick
-        If grdCiudades.CurrentRowIndex <> -1 Then
+        If davCiudades.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -128,7 +128,7 @@ Public Class frmDot_ConsultaCiudades
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
                 grdCiudades.TableStyles.Add(DataGridTableStyle1)
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
-                If grdCiudades.CurrentRowIndex <> -1 Then
+                If davCiudades.Count > 0 Then
                     grdCiudades.Select(0)
                 End If
             End If

@@ -95,11 +95,11 @@ Public Class frmDot_ConsultaGrupos
     End Sub
 
     Private Sub grdGpo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.CurrentCellChanged, grdGpo.Click
-        If grdGpo.CurrentRowIndex <> -1 Then grdGpo.Select(grdGpo.CurrentRowIndex)
+        If davGpo.Count > 0 Then grdGpo.Select(grdGpo.CurrentRowIndex)
     End Sub
 
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -112,7 +112,7 @@ Public Class frmDot_ConsultaGrupos
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
-        If grdGpo.CurrentRowIndex <> -1 Then grdGpo.Select(0)
+        If davGpo.Count > 0 Then grdGpo.Select(0)
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -164,7 +164,7 @@ Public Class frmDot_ConsultaGrupos
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 grdGpo.DataSource = davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then grdGpo.Select(0)
+                If davGpo.Count > 0 Then grdGpo.Select(0)
             End If
 
         Catch exc As Exception

@@ -394,7 +394,7 @@ Partial Public Class frmDot_ConsultaProveedores
     ''' </summary>
     Private Sub grdPrv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.Click, grdPrv.CurrentCellChanged
 
-        If grdPrv.CurrentRowIndex = -1 Then                     ' No hay registros
+        If davPrv.Count = 0 Then                     ' No hay registros
         Else                                                    ' Hay registros
             Me.grdPrv.Select(Me.grdPrv.CurrentRowIndex())
         End If                                                  ' Fin de la validación de contenido
@@ -403,7 +403,7 @@ Partial Public Class frmDot_ConsultaProveedores
 
     Private Sub grdPrv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.DoubleClick
 
-        If Me.grdPrv.CurrentRowIndex = -1 Then             ' No hay registros
+        If davPrv.Count = 0 Then             ' No hay registros
         Else                                               ' Hay registros
             Asigna_campos()
             Me.Close()
@@ -424,9 +424,9 @@ Partial Public Class frmDot_ConsultaProveedores
         grdPrv.DataSource = davPrv
 
         ' Si hay registros, posiciona el indice del grid en el primer registro
-        If grdPrv.CurrentRowIndex = -1 Then             ' No hay registros
+        If davPrv.Count = 0 Then             ' No hay registros
         Else                                            ' Hay registros
-            ' Highlights the first row after each refilter. CurrentRowIndex is -1 when the filter
+            ' Highlights the first row after each refilter. The view is empty when the filter
             ' leaves no rows.
             Me.grdPrv.Select(0)                         ' Posiciona el indice del grid en cero
         End If                                          ' Verificar que haya registros
@@ -539,7 +539,7 @@ Partial Public Class frmDot_ConsultaProveedores
                 'Exhibir en el datagrid
                 grdPrv.DataSource = davPrv
                 ' El grid reposiciona solo en el primer registro
-                If Me.grdPrv.CurrentRowIndex <> -1 Then             ' Hay registros
+                If davPrv.Count > 0 Then             ' Hay registros
                     Me.grdPrv.Select(0)                             ' Posiciona el indice del grid en cero
                 End If                                              ' Verificar que haya registros
             End If

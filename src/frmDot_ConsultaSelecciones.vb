@@ -103,7 +103,7 @@ Public Class frmDot_ConsultaSelecciones
 
     Private Sub grdSel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdSel.Click, grdSel.CurrentCellChanged
 
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             grdSel.Select(grdSel.CurrentRowIndex)
         End If
 
@@ -111,7 +111,7 @@ Public Class frmDot_ConsultaSelecciones
 
     Private Sub grdSel_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdSel.DoubleClick
 
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             Call Asigna_campos()
             Me.Close()
         End If
@@ -121,7 +121,7 @@ Public Class frmDot_ConsultaSelecciones
     Private Sub Procesa_grid()
         Call Ejecuta_Proceso()
         grdSel.DataSource = davSel
-        If grdSel.CurrentRowIndex <> -1 Then
+        If davSel.Count > 0 Then
             grdSel.Select(0)
         End If
     End Sub
@@ -179,7 +179,7 @@ Public Class frmDot_ConsultaSelecciones
                 davSel = New DataView
                 davSel = dasSel.Tables("grdSel").DefaultView
                 grdSel.DataSource = davSel
-                If grdSel.CurrentRowIndex <> -1 Then
+                If davSel.Count > 0 Then
                     grdSel.Select(0)
                 End If
             End If

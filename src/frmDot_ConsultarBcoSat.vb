@@ -90,14 +90,14 @@ Public Class frmDot_ConsultarBcoSat
     End Sub
 
     Private Sub grdGpo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.Click, grdGpo.CurrentCellChanged
-        ' CurrentRowIndex is -1 when the view has no rows.
-        If grdGpo.CurrentRowIndex <> -1 Then
+        ' The view's Count is 0 when it has no rows (Mono gives CurrentRowIndex 0, not -1).
+        If davGpo.Count > 0 Then
             grdGpo.Select(grdGpo.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -106,7 +106,7 @@ Public Class frmDot_ConsultarBcoSat
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         Me.grdGpo.DataSource = Me.davGpo
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Me.grdGpo.CurrentRowIndex = 0
             Me.grdGpo.Select(0)
         End If
@@ -168,7 +168,7 @@ Public Class frmDot_ConsultarBcoSat
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 Me.grdGpo.DataSource = Me.davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then
+                If davGpo.Count > 0 Then
                     Me.grdGpo.CurrentRowIndex = 0
                     Me.grdGpo.Select(0)
                 End If

@@ -80,12 +80,12 @@ Public Class frmDot_ConsultarZonas
         Procesa_grid()
     End Sub
     Private Sub grdGpo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.CurrentCellChanged, grdGpo.Click
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             grdGpo.Select(grdGpo.CurrentRowIndex)
         End If
     End Sub
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -93,7 +93,7 @@ Public Class frmDot_ConsultarZonas
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             grdGpo.Select(0)
         End If
     End Sub
@@ -145,7 +145,7 @@ Public Class frmDot_ConsultarZonas
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 grdGpo.DataSource = davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then
+                If davGpo.Count > 0 Then
                     grdGpo.Select(0)
                 End If
             End If

@@ -73,11 +73,11 @@ Public Class frmDot_ConsultarPaises
     End Sub
 
     Private Sub grdCiudades_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick, grdCiudades.Click
-        If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(grdCiudades.CurrentRowIndex)
+        If davCiudades.Count > 0 Then grdCiudades.Select(grdCiudades.CurrentRowIndex)
     End Sub
 
     Private Sub grdCiudades_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick
-        If grdCiudades.CurrentRowIndex <> -1 Then
+        If davCiudades.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -93,7 +93,7 @@ Public Class frmDot_ConsultarPaises
         Ejecuta_Proceso()
         grdCiudades.DataSource = davCiudades
         ' Highlights the first match after each refilter and skips an empty result.
-        If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(0)
+        If davCiudades.Count > 0 Then grdCiudades.Select(0)
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -144,7 +144,7 @@ Public Class frmDot_ConsultarPaises
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
                 grdCiudades.TableStyles.Add(Me.DataGridTableStyle1)
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
-                If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(0)
+                If davCiudades.Count > 0 Then grdCiudades.Select(0)
             End If
         Catch excError As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
