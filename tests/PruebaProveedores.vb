@@ -163,16 +163,27 @@ Public Class PruebaProveedores
     End Sub
 
     <Fact>
-    Public Sub Consulta_de_proveedores_regresa_la_clave_y_la_de_zonas_sin_eleccion_no_cambia_la_zona()
-        Dim frm = Captura("90005", "PROVEEDOR CONSULTA 90005")
+    Public Sub Consulta_de_proveedores_filtra_imprime_y_regresa_la_clave_y_la_de_zonas_sin_eleccion_no_cambia_la_zona()
+        Boton(Captura("90005", "PROVEEDOR CONSULTA 90005"), 10)
+        Dim frm = Captura("90006", "PROVEEDOR CONSULTA 90006")
+        frm.txtGpo.Text = "991" : frm.CheckBox5.Checked = True
         Boton(frm, 10)
+        Dim strRep As String = ""
         AlAbrir(Of frmDot_ConsultaProveedores)(Sub(f)
                                                    f.txtNombre.Text = "PROVEEDOR CONSULTA 9"
+                                                   f.txtGpo.Text = "991" : f.txtSel.Text = "005"
+                                                   AlAbrir(Of frmDot_ImpReportes)(Sub(r)
+                                                                                      strRep = r.CrystalReportViewer1.txtParametros.Text & "|" & CType(r.CrystalReportViewer1.grdDatos.DataSource, DataTable).Rows.Count
+                                                                                      r.Close()
+                                                                                  End Sub)
+                                                   Boton(f, 6)
                                                    Boton(f, 4)
                                                End Sub)
         frm.mncPrv.PerformClick()
-        Assert.Equal("90005", frm.txtPrv.Text)
-        Assert.Equal("PROVEEDOR CONSULTA 90005", frm.txtNom.Text)
+        Assert.Equal("90006", frm.txtPrv.Text)
+        Assert.Equal("PROVEEDOR CONSULTA 90006", frm.txtNom.Text)
+        Assert.Contains("NomGpo: GRUPO PRUEBA", strRep)
+        Assert.EndsWith("Sel: 005" & vbCrLf & "NomSel: SELECCION 5|1", strRep)
         modClaveZon = "991"
         AlAbrir(Of frmDot_ConsultarZonas)(Sub(f) f.Close())
         frm.mnuConZon.PerformClick()
@@ -189,5 +200,12 @@ Public Class PruebaProveedores
         frm.Show()
         modOpciones = strOpciones
         Assert.Equal("False|True|True|False", String.Join("|", frm.mnuAltaCtaContab.Enabled, frm.mncAltaCiudades.Enabled, frm.mnuAltGpo.Enabled, frm.mnuAltZon.Enabled))
+        Dim bolAbrio As Boolean
+        AlAbrir(Of frmDot_AltaCiudades)(Sub(f)
+                                            bolAbrio = True
+                                            f.Close()
+                                        End Sub)
+        frm.mncAltaCiudades.PerformClick()
+        Assert.True(bolAbrio)
     End Sub
 End Class
