@@ -122,6 +122,15 @@ Public Class PruebaProveedores
         Boton(frm, 10)
         Assert.Contains("No existe la cuenta de mayor 9903", Mensajes)
         Assert.Equal("9901 0001", Prv("OpePrv_Cta", "90002"))
+        'La consulta del catálogo llena la cuenta de último nivel
+        AlAbrir(Of frmDot_CatCtaDesMay)(Sub(f)
+                                            f.txtCta.Text = "9902 0001 0001"
+                                            Boton(f, 4)
+                                        End Sub)
+        frm.mniConCatCta.PerformClick()
+        Assert.Equal("9902|0001|0001|ULTIMA", String.Join("|", frm.txtCc1.Text, frm.txtCc2.Text, frm.txtCc3.Text, frm.lblSub2.Text))
+        Boton(frm, 10)
+        Assert.Equal("9902 0001 0001", Prv("OpePrv_Cta", "90002"))
     End Sub
 
     <Fact>
