@@ -65,7 +65,12 @@ Public Class PruebaCompras
     <Fact>
     Public Sub Alta_de_compra_graba_la_factura_y_la_bitacora()
         Proveedor("80001", "85")
+        'Su cuenta contable muestra los nombres del catálogo de BDCnt
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCat WHERE CntCat_Clave IN ('8801', '8801 0080')")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCat (CntCat_Clave, CntCat_Nombre) VALUES ('8801', 'PROVEEDORES'), ('8801 0080', 'FERRETERIA')")
+        Valor(modstrCnnBDOpe, "UPDATE OpePrv SET OpePrv_Cta = '8801 0080' WHERE OpePrv_Cve = '80001'")
         Dim frm As frmDot_Factura = Captura("80001", "5001", "1160")
+        Assert.Equal({"PROVEEDORES", "FERRETERIA"}, {frm.lblMayor.Text, frm.lblSub1.Text})
         Boton(frm, 2)
         Assert.Equal(1000D, CDec(Doc("DotDoc_Va15", "80001", "5001")))
         Assert.Equal(160D, CDec(Doc("DotDoc_Iva15", "80001", "5001")))
