@@ -175,12 +175,20 @@ Public Class PruebaCompras
         frm.Show()
         frm.txtPrv.Text = "80007"
         Dim intRenglones As Integer
+        Dim strReporte As String = ""
         AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
                                               intRenglones = CType(frmC.grdDot.DataSource, DataView).Count
+                                              AlAbrir(Of frmDot_ImpReportes)(Sub(frmR)
+                                                                                 strReporte = frmR.CrystalReportViewer1.txtParametros.Text
+                                                                                 frmR.Close()
+                                                                             End Sub)
+                                              Boton(frmC, 6)
                                               Boton(frmC, 4)
                                           End Sub)
         frm.mnuConDoc.PerformClick()
         Assert.Equal(1, intRenglones)
+        Assert.StartsWith("cyrDocs", strReporte)
+        Assert.Contains("Proveedor: 80007  PROVEEDOR 80007", strReporte)
         Assert.Equal({"5008", "580.00", "500.00"}, {frm.txtFac.Text, frm.txtTot.Text, frm.txtVa15.Text})
 
         'Cerrada sin elegir, no vuelve a cargar la factura anterior
@@ -207,7 +215,7 @@ Public Class PruebaCompras
     End Sub
 
     <Fact>
-    Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_y_lo_abre()
+    Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_imprime_y_lo_abre()
         'Pagos de marzo: proveedor nacional (04) con actos al 16% y retención, extranjero (05) de importación
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
@@ -232,6 +240,15 @@ Public Class PruebaCompras
         Dim strLineas() As String = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))
         Assert.Contains(String.Join("|", {"04", "85", "RFC80008", "", "", "", "", "1500", "", "", "", "", "", "", "", "", "", "", "40", ""}) & "|", strLineas)
         Assert.Contains(String.Join("|", {"05", "85", "", "RFC80009", "PROVEEDOR 80009", "US", "ESTADOUNIDENSE", "", "", "", "", "2000", "", "", "", "300", "", "", "", ""}) & "|", strLineas)
+
+        Dim strReporte As String = ""
+        AlAbrir(Of frmDot_ImpReportes)(Sub(frmR)
+                                           strReporte = frmR.CrystalReportViewer1.txtParametros.Text
+                                           frmR.Close()
+                                       End Sub)
+        Boton(frm, 6)
+        Assert.StartsWith("cyrDiot", strReporte)
+        Assert.Contains("Mes: Marzo", strReporte)
 
         Boton(frm, 14)
         ChDir(strDir)
