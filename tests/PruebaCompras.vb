@@ -47,12 +47,12 @@ Public Class PruebaCompras
         Return Valor(modstrCnnBDDOT, "SELECT " & strCampo & " FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Doc = @p1 AND DotDoc_Tip = '0'", strPrv, strFac)
     End Function
 
-    'Actúa sobre el primer formulario T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
     Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Visible Then
+                                     If TypeOf frm Is T AndAlso frm.Modal Then
                                          tmr.Stop()
                                          accion(frm)
                                          Exit For
