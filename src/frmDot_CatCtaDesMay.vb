@@ -109,13 +109,13 @@ Public Class frmDot_CatCtaDesMay
     End Sub
 
     Private Sub grdCuenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCuenta.Click, grdCuenta.CurrentCellChanged
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(grdCuenta.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdCuenta_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdCuenta.DoubleClick
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If

@@ -394,7 +394,7 @@ Partial Public Class frmDot_ConsultaProveedores
     ''' </summary>
     Private Sub grdPrv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.Click, grdPrv.CurrentCellChanged
 
-        If grdPrv.CurrentRowIndex = -1 Then                     ' No hay registros
+        If davPrv.Count = 0 Then                     ' No hay registros
         Else                                                    ' Hay registros
             Me.grdPrv.Select(Me.grdPrv.CurrentRowIndex())
         End If                                                  ' Fin de la validación de contenido
@@ -403,7 +403,7 @@ Partial Public Class frmDot_ConsultaProveedores
 
     Private Sub grdPrv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.DoubleClick
 
-        If Me.grdPrv.CurrentRowIndex = -1 Then             ' No hay registros
+        If davPrv.Count = 0 Then             ' No hay registros
         Else                                               ' Hay registros
             Asigna_campos()
             Me.Close()
@@ -424,10 +424,10 @@ Partial Public Class frmDot_ConsultaProveedores
         grdPrv.DataSource = davPrv
 
         ' Si hay registros, posiciona el indice del grid en el primer registro
-        If davPrv.Count = 0 Then            ' No hay registros
+        If davPrv.Count = 0 Then             ' No hay registros
         Else                                            ' Hay registros
-            ' Highlights the first row after each refilter. The view's count decides, since Mono's
-            ' CurrentRowIndex stays 0 when the filter leaves no rows.
+            ' Highlights the first row after each refilter. The view is empty when the filter
+            ' leaves no rows.
             Me.grdPrv.Select(0)                         ' Posiciona el indice del grid en cero
         End If                                          ' Verificar que haya registros
 

@@ -90,14 +90,14 @@ Public Class frmDot_ConsultarBcoSat
     End Sub
 
     Private Sub grdGpo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.Click, grdGpo.CurrentCellChanged
-        ' CurrentRowIndex is -1 when the view has no rows.
-        If grdGpo.CurrentRowIndex <> -1 Then
+        ' The view's Count is 0 when it has no rows (Mono gives CurrentRowIndex 0, not -1).
+        If davGpo.Count > 0 Then
             grdGpo.Select(grdGpo.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If davGpo.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If

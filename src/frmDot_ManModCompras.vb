@@ -11,6 +11,27 @@ Partial Public Class frmDot_ManModCompras
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+
+        'El Diseñador de Windows Forms requiere esta llamada.
+        InitializeComponent()
+
+    End Sub
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDot_ManModCompras))
@@ -210,24 +231,6 @@ Partial Public Class frmDot_ManModCompras
         '
         Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
-        Me.imlToolBar.Images.SetKeyName(0, "")
-        Me.imlToolBar.Images.SetKeyName(1, "")
-        Me.imlToolBar.Images.SetKeyName(2, "")
-        Me.imlToolBar.Images.SetKeyName(3, "")
-        Me.imlToolBar.Images.SetKeyName(4, "")
-        Me.imlToolBar.Images.SetKeyName(5, "")
-        Me.imlToolBar.Images.SetKeyName(6, "")
-        Me.imlToolBar.Images.SetKeyName(7, "")
-        Me.imlToolBar.Images.SetKeyName(8, "")
-        Me.imlToolBar.Images.SetKeyName(9, "")
-        Me.imlToolBar.Images.SetKeyName(10, "")
-        Me.imlToolBar.Images.SetKeyName(11, "")
-        Me.imlToolBar.Images.SetKeyName(12, "")
-        Me.imlToolBar.Images.SetKeyName(13, "")
-        Me.imlToolBar.Images.SetKeyName(14, "")
-        Me.imlToolBar.Images.SetKeyName(15, "")
-        Me.imlToolBar.Images.SetKeyName(16, "")
-        Me.imlToolBar.Images.SetKeyName(17, "")
         '
         'txtPrv
         '

@@ -9,7 +9,10 @@ Public Class frmDot_Menu
         Dim mnuCompras As MenuItem = mnuPrincipal.MenuItems.Add("&Compras")
         Dim mnuConsultas As MenuItem = mnuPrincipal.MenuItems.Add("C&onsultas")
         Dim mnuUtilerias As MenuItem = mnuPrincipal.MenuItems.Add("&Utilerías")
+        mnuCompras.MenuItems.Add("&Alta de compras", Sub() Abre(New frmDot_Factura))
+        mnuCompras.MenuItems.Add("&Modificar compras", Sub() Abre(New frmDot_ManModCompras))
         mnuConsultas.MenuItems.Add("&Centros de costo", Sub() Abre(New frmDot_ConsultaCec))
+        mnuConsultas.MenuItems.Add("&DIOT", Sub() Abre(New frmDot_ConsultarDiot))
         mnuConsultas.MenuItems.Add("Bitácora de &seguridad", Sub() Abre(New frmDot_ConsultarSeguridad))
         mnuUtilerias.MenuItems.Add("&Parámetros", Sub() Abre(New frmDot_ManParametros))
         mnuUtilerias.MenuItems.Add("P&eriodo de operación", Sub() Abre(New frmDot_ManPeriodo))
@@ -18,6 +21,7 @@ Public Class frmDot_Menu
         mnuUtilerias.MenuItems.Add("&Salir", Sub() Close())
         Menu = mnuPrincipal
         Text = "Sistema Diot"
+        Size = New Size(800, 600)
         WindowState = FormWindowState.Maximized
     End Sub
 

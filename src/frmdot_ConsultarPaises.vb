@@ -73,11 +73,11 @@ Public Class frmDot_ConsultarPaises
     End Sub
 
     Private Sub grdCiudades_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick, grdCiudades.Click
-        If grdCiudades.CurrentRowIndex <> -1 Then grdCiudades.Select(grdCiudades.CurrentRowIndex)
+        If davCiudades.Count > 0 Then grdCiudades.Select(grdCiudades.CurrentRowIndex)
     End Sub
 
     Private Sub grdCiudades_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCiudades.DoubleClick
-        If grdCiudades.CurrentRowIndex <> -1 Then
+        If davCiudades.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
