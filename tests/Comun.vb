@@ -49,6 +49,21 @@ Public Module Comun
         frm.GetType.GetMethod("tbaPrincipal_ButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {tba, New ToolBarButtonClickEventArgs(tba.Buttons(intIndice))})
     End Sub
 
+    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    Public Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In New ArrayList(Application.OpenForms)
+                                     If TypeOf frm Is T AndAlso frm.Modal Then
+                                         tmr.Stop()
+                                         accion(frm)
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+    End Sub
+
     'Primer valor de una consulta con parámetros @p0, @p1...
     Public Function Valor(ByVal strCnn As String, ByVal strSql As String, ByVal ParamArray objValores() As Object) As Object
         Using cnn As New SqlConnection(strCnn), cmd As New SqlCommand(strSql, cnn)

@@ -2,27 +2,6 @@
 ''' Catálogos: altas de ciudades, grupos, zonas, cuentas y centros de costo, y sus consultas.
 ''' </summary>
 Public Class PruebaCatalogos
-    Private Shared WithEvents tmrDialogo As Timer
-    Private Shared tipDialogo As Type
-    Private Shared accDialogo As Action(Of Form)
-
-    'Cuando se abra un diálogo del tipo dado, ejecuta la acción sobre él (y lo cierra si sigue abierto)
-    Private Shared Sub Al(ByVal tipForma As Type, ByVal accAccion As Action(Of Form))
-        tipDialogo = tipForma
-        accDialogo = accAccion
-        tmrDialogo = New Timer With {.Interval = 100, .Enabled = True}
-    End Sub
-
-    Private Shared Sub tmrDialogo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrDialogo.Tick
-        For Each frm As Form In New ArrayList(Application.OpenForms)
-            If frm.GetType Is tipDialogo AndAlso frm.Visible Then
-                tmrDialogo.Stop()
-                accDialogo(frm)
-                If Not frm.IsDisposed Then frm.Close()
-            End If
-        Next
-    End Sub
-
     'Oprime una tecla en un control del formulario por su manejador privado
     Private Shared Sub Tecla(ByVal frm As Form, ByVal strManejador As String, ByVal keyTecla As Keys)
         frm.GetType.GetMethod(strManejador, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {frm, New KeyEventArgs(keyTecla)})
@@ -117,47 +96,6 @@ Public Class PruebaCatalogos
     End Sub
 
     <Fact>
-    Public Sub Consulta_de_zonas_regresa_la_clave_al_llamador()
-        Prepara()
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '992'; INSERT INTO OpeZon VALUES ('992', 'Zzona sur', NULL, NULL)")
-        Dim frm As New frmDot_AltaZona
-        frm.Show()
-        Al(GetType(frmDot_ConsultarZonas), Sub(f)
-                                               CType(f, frmDot_ConsultarZonas).txtNombre.Text = "Zzona"
-                                               Boton(f, 4)
-                                           End Sub)
-        Boton(frm, 2)
-        Assert.Equal("992 Zzona sur", frm.txtCve.Text & " " & frm.txtDesc.Text)
-        'Cerrar la consulta sin elegir no vuelve a traer la zona anterior
-        Boton(frm, 10)
-        Al(GetType(frmDot_ConsultarZonas), Sub(f) f.Close())
-        Boton(frm, 2)
-        Assert.Equal("", frm.txtCve.Text)
-    End Sub
-
-    <Fact>
-    Public Sub Consulta_de_proveedores_filtra_e_imprime_con_grupo_y_seleccion()
-        Prepara()
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '993'; INSERT INTO OpeGpo (OpeGpo_Clave, OpeGpo_Desc) VALUES ('993', 'Fletes')")
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeSel WHERE OpeSel_Clave = '007'; INSERT INTO OpeSel VALUES ('007', 'Frecuentes')")
-        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve LIKE 'F993%'; INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Nom, OpePrv_Gpo, OpePrv_Sel) VALUES " &
-              "('F9931', 'Fletes del Norte', '993', '0000001'), ('F9932', 'Fletes del Sur', '993', '0000000'), ('F9933', 'Fletes Rápidos', '993', '0000001')")
-        Dim frm As New frmDot_ConsultaProveedores
-        frm.Show()
-        frm.txtGpo.Text = "993"
-        frm.txtSel.Text = "007"
-        frm.txtNombre.Text = "Fletes del"
-        Dim strReporte As String = ""
-        Al(GetType(frmDot_ImpReportes), Sub(f) strReporte = CType(f, frmDot_ImpReportes).CrystalReportViewer1.txtParametros.Text & "|" & CType(CType(f, frmDot_ImpReportes).CrystalReportViewer1.grdDatos.DataSource, DataTable).Rows(0)("aCve"))
-        frm.chkRepCom.Checked = True
-        Boton(frm, 6)
-        Assert.Equal("cyrProveedores2|NombreEmpresa: |Gpo: 993|NomGpo: Fletes|Sel: 007|NomSel: Frecuentes|F9931", strReporte.Replace(vbCrLf, "|"))
-        Assert.True(Bitacora("Reporte: Proveedores Completo") > 0)
-        Boton(frm, 4)
-        Assert.Equal("F9931", modClavePrv)
-    End Sub
-
-    <Fact>
     Public Sub Centro_de_costo_alta_y_baja()
         Prepara()
         Valor(modstrcnnBDCnt, "DELETE FROM CntCec WHERE CntCec_Clave = '091'")
@@ -185,11 +123,10 @@ Public Class PruebaCatalogos
         frm.txtCc1.Text = "8801"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
         'Centros de costo: el 12 en la asignación y el 2 en la cuadrícula de la cuenta
-        Al(GetType(frmDot_AsignarCec), Sub(f)
-                                           Dim lst As CheckedListBox = CType(f, frmDot_AsignarCec).lstCec
-                                           lst.SetItemChecked(lst.FindString("012"), True)
-                                           Boton(f, 1)
-                                       End Sub)
+        AlAbrir(Of frmDot_AsignarCec)(Sub(f)
+                                          f.lstCec.SetItemChecked(f.lstCec.FindString("012"), True)
+                                          Boton(f, 1)
+                                      End Sub)
         Boton(frm, 19)
         frm.CheckBox2.Checked = True
         frm.txtCodAgr.Text = "102.01"

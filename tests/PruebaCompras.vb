@@ -47,20 +47,6 @@ Public Class PruebaCompras
         Return Valor(modstrCnnBDDOT, "SELECT " & strCampo & " FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Doc = @p1 AND DotDoc_Tip = '0'", strPrv, strFac)
     End Function
 
-    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
-    Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Modal Then
-                                         tmr.Stop()
-                                         accion(frm)
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
 
     <Fact>
     Public Sub Alta_de_compra_graba_la_factura_y_la_bitacora()
