@@ -46,45 +46,45 @@ Public Class PruebaCatalogos
     <Fact>
     Public Sub Grupo_alta_y_baja_rechazada_con_insumo()
         Prepara()
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '991'; DELETE FROM OpeStk WHERE OpeStk_Cve = 'INS991'")
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeGpo WHERE OpeGpo_Clave = '994'; DELETE FROM OpeStk WHERE OpeStk_Cve = 'INS994'")
         Dim frm As New frmDot_AltaGrupo
         frm.Show()
-        frm.txtCve.Text = "991"
+        frm.txtCve.Text = "994"
         frm.txtDesc.Text = "Refacciones"
         frm.chkCtoVta.Checked = True
         Boton(frm, 8)
-        Assert.Equal("1", Valor(modstrCnnBDOpe, "SELECT OpeGpo_Scv FROM OpeGpo WHERE OpeGpo_Clave = '991'"))
-        Valor(modstrCnnBDOpe, "INSERT INTO OpeStk (OpeStk_Cve, OpeStk_Tip, OpeStk_Gpo) VALUES ('INS991', 'I', '991')")
-        frm.txtCve.Text = "991"
+        Assert.Equal("1", Valor(modstrCnnBDOpe, "SELECT OpeGpo_Scv FROM OpeGpo WHERE OpeGpo_Clave = '994'"))
+        Valor(modstrCnnBDOpe, "INSERT INTO OpeStk (OpeStk_Cve, OpeStk_Tip, OpeStk_Gpo) VALUES ('INS994', 'I', '994')")
+        frm.txtCve.Text = "994"
         Boton(frm, 12)
         Assert.Contains("Ya que está asignado a un insumo", String.Join("|", Mensajes))
-        Assert.NotNull(Valor(modstrCnnBDOpe, "SELECT OpeGpo_Desc FROM OpeGpo WHERE OpeGpo_Clave = '991'"))
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeStk WHERE OpeStk_Cve = 'INS991'")
-        frm.txtCve.Text = "991"
+        Assert.NotNull(Valor(modstrCnnBDOpe, "SELECT OpeGpo_Desc FROM OpeGpo WHERE OpeGpo_Clave = '994'"))
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeStk WHERE OpeStk_Cve = 'INS994'")
+        frm.txtCve.Text = "994"
         Boton(frm, 12)
-        Assert.Null(Valor(modstrCnnBDOpe, "SELECT OpeGpo_Desc FROM OpeGpo WHERE OpeGpo_Clave = '991'"))
-        Assert.True(Bitacora("Baja: Grupo, 991, Refacciones") > 0)
+        Assert.Null(Valor(modstrCnnBDOpe, "SELECT OpeGpo_Desc FROM OpeGpo WHERE OpeGpo_Clave = '994'"))
+        Assert.True(Bitacora("Baja: Grupo, 994, Refacciones") > 0)
     End Sub
 
     <Fact>
     Public Sub Zona_alta_con_cuenta_y_baja_rechazada_con_proveedor()
         Prepara()
-        Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '991'; DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9910'")
-        Cuentas("9991", "9991 0001")
+        Valor(modstrCnnBDOpe, "DELETE FROM OpeZon WHERE OpeZon_Cve = '994'; DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9940'")
+        Cuentas("6601", "6601 0001")
         Dim frm As New frmDot_AltaZona
         frm.Show()
-        frm.txtCve.Text = "991"
+        frm.txtCve.Text = "994"
         frm.txtDesc.Text = "Norte"
-        frm.txtCc1.Text = "9991"
+        frm.txtCc1.Text = "6601"
         frm.txtCc2.Text = "0001"
         Boton(frm, 8)
-        Assert.Equal("9991 0001 Cuenta 9991 0001", Valor(modstrCnnBDOpe, "SELECT OpeZon_Cta || ' ' || OpeZon_Nom FROM OpeZon WHERE OpeZon_Cve = '991'"))
-        Valor(modstrCnnBDOpe, "INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Zon) VALUES ('Z9910', '991')")
-        frm.txtCve.Text = "991"
+        Assert.Equal("6601 0001 Cuenta 6601 0001", Valor(modstrCnnBDOpe, "SELECT OpeZon_Cta || ' ' || OpeZon_Nom FROM OpeZon WHERE OpeZon_Cve = '994'"))
+        Valor(modstrCnnBDOpe, "INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Zon) VALUES ('Z9940', '994')")
+        frm.txtCve.Text = "994"
         Boton(frm, 12)
         Assert.Contains("Ya que está asignada a un proveedor", String.Join("|", Mensajes))
-        Assert.NotNull(Valor(modstrCnnBDOpe, "SELECT OpeZon_Des FROM OpeZon WHERE OpeZon_Cve = '991'"))
-        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9910'")
+        Assert.NotNull(Valor(modstrCnnBDOpe, "SELECT OpeZon_Des FROM OpeZon WHERE OpeZon_Cve = '994'"))
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = 'Z9940'")
         'La alta de cuentas desde la zona depende de la opción 52 del usuario
         Assert.True(frm.mnuAltCtaContab.Enabled)
         modOpciones = StrDup(100, "1")
@@ -115,12 +115,12 @@ Public Class PruebaCatalogos
     <Fact>
     Public Sub Cuenta_alta_con_centros_de_costo_y_bajas_rechazadas()
         Prepara()
-        Cuentas("8", "88")
-        Valor(modstrcnnBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta LIKE '88%'; DELETE FROM CntCec WHERE CntCec_Clave IN ('002', '012')")
+        Cuentas("5", "55")
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta LIKE '55%'; DELETE FROM CntCec WHERE CntCec_Clave IN ('002', '012')")
         Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('002', 'Ventas'), ('012', 'Planta')")
         Dim frm As New frmDot_AltaCtaContab
         frm.Show()
-        frm.txtCc1.Text = "8801"
+        frm.txtCc1.Text = "5501"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
         'Centros de costo: el 12 en la asignación y el 2 en la cuadrícula de la cuenta
         AlAbrir(Of frmDot_AsignarCec)(Sub(f)
@@ -133,29 +133,29 @@ Public Class PruebaCatalogos
         frm.txtDesc.Text = "Bancos"
         frm.cmbNat.SelectedIndex = 1
         Boton(frm, 8)
-        Assert.Equal("Bancos 0 1 102.01 N", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre || ' ' || CntCat_Tip || ' ' || CntCat_Nat || ' ' || CntCat_CodAgr || ' ' || CntCat_Uuid FROM CntCat WHERE CntCat_Clave = '8801'"))
-        Assert.Equal("010000000001", Valor(modstrcnnBDCnt, "SELECT left(CntCat_Cen, 12) FROM CntCat WHERE CntCat_Clave = '8801'"))
-        frm.txtCc1.Text = "8801"
+        Assert.Equal("Bancos 0 1 102.01 N", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre || ' ' || CntCat_Tip || ' ' || CntCat_Nat || ' ' || CntCat_CodAgr || ' ' || CntCat_Uuid FROM CntCat WHERE CntCat_Clave = '5501'"))
+        Assert.Equal("010000000001", Valor(modstrcnnBDCnt, "SELECT left(CntCat_Cen, 12) FROM CntCat WHERE CntCat_Clave = '5501'"))
+        frm.txtCc1.Text = "5501"
         frm.txtCc2.Text = "0001"
         Tecla(frm, "txtCc3_KeyDown", Keys.Enter)
         frm.txtCodAgr.Text = "102.01"
         frm.txtDesc.Text = "Banco uno"
         Boton(frm, 8)
-        Assert.Equal("Banco uno", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave = '8801 0001'"))
+        Assert.Equal("Banco uno", Valor(modstrcnnBDCnt, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave = '5501 0001'"))
         Assert.Empty(Mensajes)
-        frm.txtCc1.Text = "8801"
+        frm.txtCc1.Text = "5501"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
         Boton(frm, 12)
         Assert.Contains("Tiene subcuentas", String.Join("|", Mensajes))
-        Valor(modstrcnnBDCnt, "INSERT INTO CntCdx (CntCdx_Cta, CntCdx_Car) VALUES ('8801 0001', 10)")
-        frm.txtCc1.Text = "8801"
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCdx (CntCdx_Cta, CntCdx_Car) VALUES ('5501 0001', 10)")
+        frm.txtCc1.Text = "5501"
         frm.txtCc2.Text = "0001"
         Tecla(frm, "txtCc3_KeyDown", Keys.Enter)
         Boton(frm, 12)
         Assert.Contains("Tiene movimientos en cardex", String.Join("|", Mensajes))
-        Assert.Equal(2L, Valor(modstrcnnBDCnt, "SELECT COUNT(*) FROM CntCat WHERE CntCat_Clave LIKE '8801%'"))
+        Assert.Equal(2L, Valor(modstrcnnBDCnt, "SELECT COUNT(*) FROM CntCat WHERE CntCat_Clave LIKE '5501%'"))
         'Sin la cuenta del nivel superior no hay alta
-        frm.txtCc1.Text = "8901"
+        frm.txtCc1.Text = "5601"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
         Assert.Contains("No existe la estructura jerárquica", String.Join("|", Mensajes))
     End Sub
