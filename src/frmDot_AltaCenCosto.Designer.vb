@@ -65,6 +65,7 @@ Partial Class frmDot_AltaCenCosto
             Me.tbaPrincipal.Buttons.Add(tbb)
         Next
         Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         Me.tbaPrincipal.Location = New System.Drawing.Point(0, 0)
         Me.tbaPrincipal.Name = "tbaPrincipal"
         Me.tbaPrincipal.ShowToolTips = True

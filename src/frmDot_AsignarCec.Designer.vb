@@ -21,6 +21,7 @@ Partial Class frmDot_AsignarCec
             Me.tbaPrincipal.Buttons.Add(tbb)
         Next
         Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         Me.tbaPrincipal.ShowToolTips = True
         '
         'lblCta
