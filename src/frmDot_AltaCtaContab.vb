@@ -207,6 +207,7 @@ Public Class frmDot_AltaCtaContab
             Case 19
                 modCta = strCtaContab
                 modDes = txtDesc.Text
+                Asignar_VecCC() 'Lleva al vector las casillas marcadas, que Exhibir_VecCC repone al regresar
                 Dim frmACC As New frmDot_AsignarCec
                 frmACC.ShowDialog()
                 Exhibe_grid()

@@ -122,13 +122,13 @@ Public Class PruebaCatalogos
         frm.Show()
         frm.txtCc1.Text = "5501"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
-        'Centros de costo: el 12 en la asignación y el 2 en la cuadrícula de la cuenta
+        'Centros de costo: el 2 en las casillas de la cuenta y el 12 en la asignación
+        frm.CheckBox2.Checked = True
         AlAbrir(Of frmDot_AsignarCec)(Sub(f)
                                           f.lstCec.SetItemChecked(f.lstCec.FindString("012"), True)
                                           Boton(f, 1)
                                       End Sub)
         Boton(frm, 19)
-        frm.CheckBox2.Checked = True
         frm.txtCodAgr.Text = "102.01"
         frm.txtDesc.Text = "Bancos"
         frm.cmbNat.SelectedIndex = 1
