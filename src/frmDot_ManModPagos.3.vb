@@ -1,10 +1,10 @@
 Partial Public Class frmDot_ManModPagos
     Inherits System.Windows.Forms.Form
 
-    Dim claExhibeLogo As claseExhibeLogo
+    Dim claExhibeLogo As New claseExhibeLogo
     Dim frmConPag As frmDot_ConsultarDocs
-    Dim cnnBDDot As SqlClient.SqlConnection
-    Dim dapDoc As SqlClient.SqlDataAdapter
+    Dim cnnBDDot As New SqlClient.SqlConnection
+    Dim dapDoc As New SqlClient.SqlDataAdapter
     Dim strDoc As String
     Dim strDatos As String
     Dim bolExistePrv As Boolean
@@ -21,7 +21,107 @@ Partial Public Class frmDot_ManModPagos
     Dim decIvaNa15 As Decimal
     Dim decIvaNa10 As Decimal
     Dim decIvaRet As Decimal
-    Dim claLic As claseLicenciamiento
+    Dim claLic As New claseLicenciamiento
+    '------------------ Declaración de variables para el acceso a datos
+    Dim cnnBDDotDoc As New SqlConnection
+    Dim cmdDoc As New SqlCommand
+    Dim darDoc As SqlDataReader
+    Dim dapDot As New SqlDataAdapter
+    Dim cnnBDCdx As New SqlConnection      '  Conexión a la Base de Datos
+    Dim dapCdx As New SqlDataAdapter
+    Dim dasCdx As New DataSet
+    Dim datCdx As New DataTable
+    Dim cnnBDOpe As New SqlConnection
+    Dim cmdProv As New SqlCommand
+    Dim dapProv As New SqlDataAdapter
+    Dim darProv As SqlDataReader
+    Dim cnnBDSEG As New SqlConnection
+    Dim cmdDatos As New SqlCommand
+    Dim darTemp As SqlDataReader
+    Dim cnnBDCnt As New SqlConnection
+    Dim cnnBDCnt2 As New SqlConnection
+    Dim cnnBDCntNomCta As New SqlConnection
+    Dim cmdNomCta As New SqlCommand
+    Dim dapCuenta As New SqlDataAdapter
+    Dim cmdCuenta As New SqlCommand
+    Dim darCuenta As SqlDataReader
+    Dim dapNivInf As New SqlDataAdapter
+    Dim cmdNivInf As New SqlCommand
+    Dim darNivInf As SqlDataReader
+    '------------------ Otras declaraciones
+    Dim strDot As String        'Cadena de qryDot
+    Dim strCdx As String
+    Dim strProv As String
+    Dim strCuenta As String
+    Dim strNivInf As String
+    Dim strNomCta As String
+    Dim strCtaM123 As String
+    Dim strDesc As String
+    Dim strCtaContabAnt As String
+    Dim bolExisteNivInf As Boolean
+    Dim bolExisteCnt As Boolean
+    Dim strNomSvr As String
+    Dim strTip As String
+    Dim strFechaG As String     'Fecha en formato para grabar
+    Dim strCvePol As String
+    Dim strClavePrv As String
+    Dim strClaveDoc As String
+    Dim strFilPrv As String
+    Dim strFilDoc As String
+    Dim strFiltro As String
+    Dim decIva0 As Decimal      'Monto de IVA a tasa 0%
+    Dim decIvaEx As Decimal     'Monto del IVA exento
+    Dim decIvaNa0 As Decimal    'Monto del IVA No Acreditable del 0%
+    Dim decIvaNaEx As Decimal   'Monto del IVA No Acreditable exento
+    Dim decIvaDevDsc As Decimal     'Monto del IVA en devoluciones o descuentos
+    Dim decVaTot As Decimal     'Total del valor de aplicación de IVA  
+    Dim decIvaTot As Decimal    'Total del IVA
+    Dim decIvaNaTot As Decimal  'Total del IVA No Acreditable
+    Dim decDed As Decimal       'Monto Total de deducción
+    Dim decOtrRet As Decimal    'Total de otras retenciones
+    Dim decVaIm15 As Decimal    'Valor de aplicación del 15% IVA o TASA Importación
+    Dim decVaIm10 As Decimal    'Valor de aplicación del 10% o TASA Importación
+    Dim decVaIm0 As Decimal     'Valor de aplicación a tasa 0% Importación
+    Dim decVaImEx As Decimal    'Valor de aplicacion exento de IVA Importación
+    Dim decIvaIm15 As Decimal   'Monto del IVA del 15% Importación
+    Dim decIvaIm10 As Decimal   'Monto del IVA del 10% Importación
+    Dim decIvaIm0 As Decimal    'Monto de IVA a tasa 0% Importación
+    Dim decIvaImEx As Decimal   'Monto del IVA exento Importación
+    Dim decIvaNaIm15 As Decimal   'Monto del IVA No acreditable del 15% Importación
+    Dim decIvaNaIm10 As Decimal   'Monto del IVA No Acreditable del 10% Importación
+    Dim decIvaNaIm0 As Decimal    'Monto del IVA No Acreditable del 0% Importación
+    Dim decIvaNaImEx As Decimal   'Monto del IVA No Acreditable exento Importación
+    Dim decVaImTot As Decimal     'Total del valor de aplicación de IVA  Importación
+    Dim decIvaImTot As Decimal    'Total del IVA  Importación
+    Dim decIvaNaImTot As Decimal    'Total del IVA No Acreditable  Importación
+    Dim decIvaTra As Decimal    'IVA trasladado (acreditable y no acreditable)
+    Dim decTotTot As Decimal    'Total del documento
+    Dim decTot As Decimal       'Monto de la operación
+    Dim decPag As Decimal       'Pagos del documento
+    Dim decSal As Decimal       'Saldo del documento
+    Dim decDocTot As Decimal    'Importe del documento para el prorrateo
+    Dim decPor15 As Decimal     'Proporción de cada tasa en el importe del documento
+    Dim decPor10 As Decimal
+    Dim decPorNa15 As Decimal
+    Dim decPorNa10 As Decimal
+    Dim decPor0 As Decimal
+    Dim decPorEx As Decimal
+    Dim bolSel(3) As Boolean
+    '------------------ Licencia por PC y opciones del usuario
+    Dim claLicMacAdr As New claseLicMacAdr
+    Dim claLicMacAdrVista As New claseLicMacAdrVista
+    Dim bolExisteLicPc As Boolean
+    Dim strVerSO As String
+    Dim strOpciones As String
+    Dim strUsuarioSistema As String
+    Dim strNombre As String
+    Dim strVectorOpciones As String
+    Dim intOpc As Integer
+    Dim intMaxOpc As Integer
+    Dim bolExisteRegistro As Boolean
+    Dim strAnos As String
+    Dim strClaveAnos As String
+    Dim strVectorAnos As String
 
     Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
     ''' <summary>
@@ -110,8 +210,9 @@ Partial Public Class frmDot_ManModPagos
 
             Case 10
                 ' The document dialog reads modTipRep. This path sets 1, and the document menu
-                ' sets 0.
+                ' sets 0. A new dialog each time, so it lists the payments as they are now.
                 modTipRep = 1
+                frmConPag = New frmDot_ConsultarDocs
                 frmConPag.ShowDialog()
                 ' An empty modClavePrv means the dialog closed without a choice.
                 If modClavePrv = "" Then
@@ -283,10 +384,13 @@ Partial Public Class frmDot_ManModPagos
             txtVa0.Enabled = True
             txtVaEx.Enabled = True
         End If
-        ' The "0" prefix builds a different key from the "1" used when loading the document, so
-        ' Leer_Fac reads with this key.
+        ' The "0" prefix builds the invoice key, different from the "1" used when loading the
+        ' payment. Leer_Fac runs strDoc, so strDoc is set to this key, and Calcular_Pagos shows
+        ' the invoice's Importe, Pagos and Saldo, from which Asignar_Valores prorates.
         strClave = "0" & txtPrv.Text.Trim & txtFac.Text.Trim
+        strDoc = "SELECT * FROM DotDoc WHERE DotDoc_Cve = " + PreparaStr(strClave)
         Call Leer_Fac()
+        Call Calcular_Pagos()
         If decIvaRet = 0 Then
             Asignar_Valores()
         Else

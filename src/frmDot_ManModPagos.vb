@@ -9,6 +9,8 @@ Partial Public Class frmDot_ManModPagos
     ''' renaming a field breaks every Handles clause that names it. Friend access also lets other
     ''' code in the same assembly reach the controls directly.
     ''' </summary>
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
     Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton

@@ -6,7 +6,10 @@ Partial Public Class frmDot_Pago
     ''' fields. Renaming or removing a field breaks those clauses. Assigning a new instance detaches
     ''' the handlers from the old control and attaches them to the new one.
     ''' </summary>
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
     Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
