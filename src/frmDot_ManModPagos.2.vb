@@ -244,25 +244,6 @@ Partial Public Class frmDot_ManModPagos
         '
         Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
-        Me.imlToolBar.Images.SetKeyName(0, "")
-        Me.imlToolBar.Images.SetKeyName(1, "")
-        Me.imlToolBar.Images.SetKeyName(2, "")
-        Me.imlToolBar.Images.SetKeyName(3, "")
-        Me.imlToolBar.Images.SetKeyName(4, "")
-        Me.imlToolBar.Images.SetKeyName(5, "")
-        Me.imlToolBar.Images.SetKeyName(6, "")
-        Me.imlToolBar.Images.SetKeyName(7, "")
-        Me.imlToolBar.Images.SetKeyName(8, "")
-        Me.imlToolBar.Images.SetKeyName(9, "")
-        Me.imlToolBar.Images.SetKeyName(10, "")
-        Me.imlToolBar.Images.SetKeyName(11, "")
-        Me.imlToolBar.Images.SetKeyName(12, "")
-        Me.imlToolBar.Images.SetKeyName(13, "")
-        Me.imlToolBar.Images.SetKeyName(14, "")
-        Me.imlToolBar.Images.SetKeyName(15, "")
-        Me.imlToolBar.Images.SetKeyName(16, "")
-        Me.imlToolBar.Images.SetKeyName(17, "")
-        Me.imlToolBar.Images.SetKeyName(18, "")
         '
         'txtPrv
         '
