@@ -11,6 +11,8 @@ Public Class frmDot_Menu
         Dim mnuUtilerias As MenuItem = mnuPrincipal.MenuItems.Add("&Utilerías")
         mnuCompras.MenuItems.Add("&Alta de compras", Sub() Abre(New frmDot_Factura))
         mnuCompras.MenuItems.Add("&Modificar compras", Sub() Abre(New frmDot_ManModCompras))
+        mnuCompras.MenuItems.Add("Alta de &operaciones con terceros", Sub() Abre(New frmDot_Pago))
+        mnuCompras.MenuItems.Add("Mo&dificar operaciones con terceros", Sub() Abre(New frmDot_ManModPagos))
         mnuConsultas.MenuItems.Add("&Centros de costo", Sub() Abre(New frmDot_ConsultaCec))
         mnuConsultas.MenuItems.Add("&DIOT", Sub() Abre(New frmDot_ConsultarDiot))
         mnuConsultas.MenuItems.Add("Bitácora de &seguridad", Sub() Abre(New frmDot_ConsultarSeguridad))
