@@ -43,23 +43,30 @@ Public Class PruebaPagos
         Return frm
     End Function
 
+    'Actúa sobre el primer formulario T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In New ArrayList(Application.OpenForms)
+                                     If TypeOf frm Is T AndAlso frm.Visible Then
+                                         tmr.Stop()
+                                         accion(frm)
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+    End Sub
+
     'Modificar operaciones: Consultar (botón 10) y, en el diálogo de pagos, el renglón del proveedor
     Private Function Elige(ByVal strNom As String) As frmDot_ManModPagos
         Dim frm As New frmDot_ManModPagos
         frm.Show()
-        Dim tmrDialogo As New Timer With {.Interval = 200}
-        AddHandler tmrDialogo.Tick, Sub()
-                                        For Each frmDoc As Form In New ArrayList(Application.OpenForms)
-                                            If TypeOf frmDoc Is frmDot_ConsultarDocs AndAlso frmDoc.Visible Then
-                                                tmrDialogo.Stop()
-                                                CType(frmDoc, frmDot_ConsultarDocs).txtNombre.Text = strNom
-                                                Boton(frmDoc, 4)
-                                            End If
-                                        Next
-                                    End Sub
-        tmrDialogo.Start()
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              frmC.txtNombre.Text = strNom
+                                              Boton(frmC, 4)
+                                          End Sub)
         Boton(frm, 10)
-        tmrDialogo.Dispose()
         Return frm
     End Function
 
@@ -72,9 +79,18 @@ Public Class PruebaPagos
         Boton(frm, 2)
         Assert.Equal(580D, CDec(Valor(modstrCnnBDDOT, "SELECT aSal FROM vwDoc WHERE aPrv = @p0", "90601")))
         Assert.Equal("A", Valor(modstrCnnBDDOT, "SELECT DotSeguridad_Tipo FROM DotSeguridad WHERE DotSeguridad_Actividad LIKE @p0", "Alta: Pago 1001,%90601%"))
-        frm = Captura("90601", "")
-        Assert.Equal("580.00", frm.lblPag.Text)
-        Assert.Equal("580.00", frm.lblSal.Text)
+        'Consultar facturas (menú de la caja de la factura) la muestra con el saldo nuevo y la carga al elegirla
+        frm = New frmDot_Pago
+        frm.Show()
+        frm.txtPrv.Text = "90601"
+        Dim objSaldo As Object = Nothing
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              objSaldo = CType(frmC.grdDot.DataSource, DataView)(0)("aSal")
+                                              Boton(frmC, 4)
+                                          End Sub)
+        frm.mnuConDoc.PerformClick()
+        Assert.Equal(580D, CDec(objSaldo))
+        Assert.Equal({"1001", "580.00", "580.00"}, {frm.txtFac.Text, frm.lblPag.Text, frm.lblSal.Text})
     End Sub
 
     <Fact>
@@ -125,6 +141,34 @@ Public Class PruebaPagos
         Boton(frm, 4)
         Assert.Equal(0, CInt(Valor(modstrCnnBDDOT, "SELECT count(*) FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Tip = '1'", "90604")))
         Assert.Equal("B", Valor(modstrCnnBDDOT, "SELECT DotSeguridad_Tipo FROM DotSeguridad WHERE DotSeguridad_Actividad LIKE @p0", "Baja: Pago 1001,%90604%"))
+    End Sub
+
+    'Consultar proveedores (menú de la caja del proveedor) lo carga con los nombres de su cuenta en BDCnt;
+    'Alta de proveedores y Compras abren sus formularios
+    <Fact>
+    Public Sub Proveedor_por_consulta_con_su_cuenta_y_altas_desde_las_cajas()
+        Dim strNom As String = Factura("90608")
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCat WHERE CntCat_Clave LIKE '9068%'")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCat (CntCat_Clave, CntCat_Nombre) VALUES ('9068', 'PROVEEDORES PAGOS'), ('9068 0001', 'SUBCUENTA 90608')")
+        Valor(modstrCnnBDOpe, "UPDATE OpePrv SET OpePrv_Cta = '9068 0001' WHERE OpePrv_Cve = @p0", "90608")
+        Dim frm As New frmDot_Pago
+        frm.Show()
+        AlAbrir(Of frmDot_ConsultaProveedores)(Sub(frmC)
+                                                    frmC.txtNombre.Text = strNom
+                                                    Boton(frmC, 4)
+                                                End Sub)
+        frm.mnuPrv.PerformClick()
+        Assert.Equal({"90608", strNom, "PROVEEDORES PAGOS", "SUBCUENTA 90608"}, {frm.txtPrv.Text, frm.lblNomPrv.Text, frm.lblMayor.Text, frm.lblSub1.Text})
+        Dim strAbiertos As String = ""
+        Dim Anota As Action(Of Form) = Sub(frmA)
+                                           strAbiertos &= frmA.Name
+                                           frmA.Close()
+                                       End Sub
+        AlAbrir(Of frmDot_AltaProv)(Anota)
+        frm.mnuAltProv.PerformClick()
+        AlAbrir(Of frmDot_Factura)(Anota)
+        frm.mnuAltDoc.PerformClick()
+        Assert.Equal("frmDot_AltaProvfrmDot_Factura", strAbiertos)
     End Sub
 
     'El pago se reparte entre las tasas en la proporción de la factura; un tercero extranjero (05) en las de importación
