@@ -43,12 +43,13 @@ Public Class PruebaPagos
         Return frm
     End Function
 
-    'Actúa sobre el primer formulario T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    'Actúa sobre el primer formulario T que se abra después (un diálogo modal detiene la prueba hasta cerrarse)
     Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
+        Dim lstAbiertos As New ArrayList(Application.OpenForms)
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Visible Then
+                                     If TypeOf frm Is T AndAlso frm.Visible AndAlso Not lstAbiertos.Contains(frm) Then
                                          tmr.Stop()
                                          accion(frm)
                                          Exit For
@@ -60,6 +61,7 @@ Public Class PruebaPagos
 
     'Modificar operaciones: Consultar (botón 10) y, en el diálogo de pagos, el renglón del proveedor
     Private Function Elige(ByVal strNom As String) As frmDot_ManModPagos
+        modCvePrv = ""  'el proveedor que otra consulta haya dejado limitaría la lista
         Dim frm As New frmDot_ManModPagos
         frm.Show()
         AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
