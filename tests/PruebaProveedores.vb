@@ -41,16 +41,17 @@ Public Class PruebaProveedores
         Return Valor(modstrCnnBDOpe, "SELECT " & strCampo & " FROM OpePrv WHERE OpePrv_Cve = @p0", strPrv)
     End Function
 
-    'Actúa sobre el primer formulario T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
-    Private Shared Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
+    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    Private Shared Function AlAbrir(Of T As Form)(ByVal accion As Action(Of T)) As Timer
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Visible Then tmr.Stop() : accion(frm) : Exit For
+                                     If TypeOf frm Is T AndAlso frm.Modal Then tmr.Stop() : accion(frm) : Exit For
                                  Next
                              End Sub
         tmr.Start()
-    End Sub
+        Return tmr
+    End Function
 
     <Fact>
     Public Sub Alta_modificacion_y_baja_con_la_negativa_por_movimientos()
@@ -181,18 +182,16 @@ Public Class PruebaProveedores
         AlAbrir(Of frmDot_ConsultaProveedores)(Sub(f)
                                                    f.txtNombre.Text = "PROVEEDOR CONSULTA 9"
                                                    f.txtGpo.Text = "991" : f.txtSel.Text = "005"
-                                                   AlAbrir(Of frmDot_ImpReportes)(Sub(r)
-                                                                                      strRep = r.CrystalReportViewer1.txtParametros.Text & "|" & CType(r.CrystalReportViewer1.grdDatos.DataSource, DataTable).Rows.Count
-                                                                                      r.Close()
-                                                                                  End Sub)
+                                                   Dim tmrRep = AlAbrir(Of frmDot_ImpReportes)(Sub(r) r.Close())
                                                    Boton(f, 6)
+                                                   tmrRep.Stop()
+                                                   strRep = String.Join("|", modRep, modDataView.Count, modGpo, ModNomGpo, modSel, modNomSel)
                                                    Boton(f, 4)
                                                End Sub)
         frm.mncPrv.PerformClick()
         Assert.Equal("90006", frm.txtPrv.Text)
         Assert.Equal("PROVEEDOR CONSULTA 90006", frm.txtNom.Text)
-        Assert.Contains("NomGpo: GRUPO PRUEBA", strRep)
-        Assert.EndsWith("Sel: 005" & vbCrLf & "NomSel: SELECCION 5|1", strRep)
+        Assert.Equal("6|1|991|GRUPO PRUEBA|005|SELECCION 5", strRep)
         modClaveZon = "991"
         AlAbrir(Of frmDot_ConsultarZonas)(Sub(f) f.Close())
         frm.mnuConZon.PerformClick()
