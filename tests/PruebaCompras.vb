@@ -47,12 +47,12 @@ Public Class PruebaCompras
         Return Valor(modstrCnnBDDOT, "SELECT " & strCampo & " FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Doc = @p1 AND DotDoc_Tip = '0'", strPrv, strFac)
     End Function
 
-    'Actúa sobre el primer formulario T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
+    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
     Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Visible Then
+                                     If TypeOf frm Is T AndAlso frm.Modal Then
                                          tmr.Stop()
                                          accion(frm)
                                          Exit For
@@ -65,7 +65,12 @@ Public Class PruebaCompras
     <Fact>
     Public Sub Alta_de_compra_graba_la_factura_y_la_bitacora()
         Proveedor("80001", "85")
+        'Su cuenta contable muestra los nombres del catálogo de BDCnt
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCat WHERE CntCat_Clave IN ('8801', '8801 0080')")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCat (CntCat_Clave, CntCat_Nombre) VALUES ('8801', 'PROVEEDORES'), ('8801 0080', 'FERRETERIA')")
+        Valor(modstrCnnBDOpe, "UPDATE OpePrv SET OpePrv_Cta = '8801 0080' WHERE OpePrv_Cve = '80001'")
         Dim frm As frmDot_Factura = Captura("80001", "5001", "1160")
+        Assert.Equal({"PROVEEDORES", "FERRETERIA"}, {frm.lblMayor.Text, frm.lblSub1.Text})
         Boton(frm, 2)
         Assert.Equal(1000D, CDec(Doc("DotDoc_Va15", "80001", "5001")))
         Assert.Equal(160D, CDec(Doc("DotDoc_Iva15", "80001", "5001")))
@@ -124,17 +129,18 @@ Public Class PruebaCompras
     End Sub
 
     <Fact>
-    Public Sub Modificar_compra_cambia_fecha_y_tasa()
+    Public Sub Modificar_compra_cambia_la_fecha()
         Proveedor("80005", "85")
         Boton(Captura("80005", "5006", "1160"), 2)
         Dim frm As frmDot_ManModCompras = Carga("80005", "5006")
         Assert.Equal({"1,160.00", "1,000.00"}, {frm.txtTot.Text, frm.txtVa15.Text})
+        Assert.False(frm.txtTot.Enabled Or frm.GroupBox5.Enabled Or frm.GroupBox9.Enabled)
         frm.dtpFec.Value = New Date(2026, 3, 10)
-        frm.rad2.Checked = True
         Boton(frm, 2)
         Assert.Equal(New Date(2026, 3, 10), Doc("DotDoc_Fec", "80005", "5006"))
-        Assert.Equal(New Object() {0D, 1074.07D, 85.93D}, {Doc("DotDoc_Va15", "80005", "5006"), Doc("DotDoc_Va10", "80005", "5006"), Doc("DotDoc_Iva10", "80005", "5006")})
+        Assert.Equal(1000D, CDec(Doc("DotDoc_Va15", "80005", "5006")))
         Assert.Equal(1L, CLng(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotDoc WHERE DotDoc_Prv = @p0", "80005")))
+        Assert.True(CInt(Valor(modstrCnnBDDOT, "SELECT COUNT(*) FROM DotSeguridad WHERE DotSeguridad_Tipo = 'M' AND DotSeguridad_Actividad LIKE @p0", "Modificacion: Compra 5006,%80005%")) > 0)
 
         'Factura inexistente: no se carga
         frm = Carga("80005", "9999")
@@ -169,12 +175,20 @@ Public Class PruebaCompras
         frm.Show()
         frm.txtPrv.Text = "80007"
         Dim intRenglones As Integer
+        Dim strReporte As String = ""
         AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
                                               intRenglones = CType(frmC.grdDot.DataSource, DataView).Count
+                                              AlAbrir(Of frmDot_ImpReportes)(Sub(frmR)
+                                                                                 strReporte = frmR.CrystalReportViewer1.txtParametros.Text
+                                                                                 frmR.Close()
+                                                                             End Sub)
+                                              Boton(frmC, 6)
                                               Boton(frmC, 4)
                                           End Sub)
         frm.mnuConDoc.PerformClick()
         Assert.Equal(1, intRenglones)
+        Assert.StartsWith("cyrDocs", strReporte)
+        Assert.Contains("Proveedor: 80007  PROVEEDOR 80007", strReporte)
         Assert.Equal({"5008", "580.00", "500.00"}, {frm.txtFac.Text, frm.txtTot.Text, frm.txtVa15.Text})
 
         'Cerrada sin elegir, no vuelve a cargar la factura anterior
@@ -185,10 +199,23 @@ Public Class PruebaCompras
         frm.mnuConDoc.PerformClick()
         Assert.Equal("", frm.txtFac.Text)
         Assert.Equal("No existe el documento", frm.ErrorProv.GetError(frm.txtFac))
+
+        'Proveedor sin facturas: la lista vacía abre y cierra sin error
+        Proveedor("80010", "85")
+        frm = New frmDot_ManModCompras
+        frm.Show()
+        frm.txtPrv.Text = "80010"
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              intRenglones = CType(frmC.grdDot.DataSource, DataView).Count
+                                              frmC.Close()
+                                          End Sub)
+        frm.mnuConDoc.PerformClick()
+        Assert.Equal(0, intRenglones)
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact>
-    Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_y_lo_abre()
+    Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_imprime_y_lo_abre()
         'Pagos de marzo: proveedor nacional (04) con actos al 16% y retención, extranjero (05) de importación
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
@@ -213,6 +240,15 @@ Public Class PruebaCompras
         Dim strLineas() As String = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))
         Assert.Contains(String.Join("|", {"04", "85", "RFC80008", "", "", "", "", "1500", "", "", "", "", "", "", "", "", "", "", "40", ""}) & "|", strLineas)
         Assert.Contains(String.Join("|", {"05", "85", "", "RFC80009", "PROVEEDOR 80009", "US", "ESTADOUNIDENSE", "", "", "", "", "2000", "", "", "", "300", "", "", "", ""}) & "|", strLineas)
+
+        Dim strReporte As String = ""
+        AlAbrir(Of frmDot_ImpReportes)(Sub(frmR)
+                                           strReporte = frmR.CrystalReportViewer1.txtParametros.Text
+                                           frmR.Close()
+                                       End Sub)
+        Boton(frm, 6)
+        Assert.StartsWith("cyrDiot", strReporte)
+        Assert.Contains("Mes: Marzo", strReporte)
 
         Boton(frm, 14)
         ChDir(strDir)
