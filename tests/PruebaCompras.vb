@@ -202,11 +202,11 @@ Public Class PruebaCompras
 
     <Fact>
     Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_imprime_y_lo_abre()
-        'Pagos de marzo: proveedor nacional (04) con actos al 16% y retención, extranjero (05) de importación
+        'Factura y pagos de marzo: proveedor nacional (04) con actos al 16% y retención, extranjero (05) de importación
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
-        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '1', '80008', '5010', '20260320', 500, 0)")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
         'El editor (programfiles\...\notepad.exe) se sustituye por uno que anota qué abrió y dónde
         Dim strPf As String = Path.Combine(Path.GetTempPath, "pf80008")

@@ -106,7 +106,7 @@ CREATE VIEW vwCdx AS
 SELECT aPrv, aDoc, count(*)::integer AS aNum, sum(aTotal) AS aTot, max(aFec) AS aFec
 FROM vwDot WHERE aTip = '1' GROUP BY aPrv, aDoc;
 
--- DIOT: a month's payments by supplier (one row per supplier, year and month). The text columns
+-- DIOT: a month's documents (invoices and payments) by supplier (one row per supplier, year and month). The text columns
 -- are filled by the program from OpePrv; the 15/10 columns hold the first and second VAT rates.
 CREATE VIEW vwDiot AS
 SELECT d.DotDoc_Prv AS aCve, d.DotDoc_Prv AS aPrv, ''::varchar(100) AS aNom, ''::varchar(2) AS aTte,
@@ -119,7 +119,7 @@ SELECT d.DotDoc_Prv AS aCve, d.DotDoc_Prv AS aPrv, ''::varchar(100) AS aNom, '':
        sum(d.DotDoc_VaImEx) AS aVaImEx, sum(coalesce(d.DotDoc_Va0, 0) + coalesce(d.DotDoc_VaIm0, 0)) AS aVa0,
        sum(d.DotDoc_VaEx) AS aVaEx, sum(d.DotDoc_IvaRet) AS aIvaRet, sum(d.DotDoc_IvaDevDsc) AS aIvDvDc,
        to_char(d.DotDoc_Fec, 'YYYY') AS aAno, to_char(d.DotDoc_Fec, 'FMMM') AS aMes, max(d.DotDoc_Fec) AS aFec
-FROM DotDoc d WHERE d.DotDoc_Tip = '1'
+FROM DotDoc d
 GROUP BY d.DotDoc_Prv, to_char(d.DotDoc_Fec, 'YYYY'), to_char(d.DotDoc_Fec, 'FMMM');
 
 INSERT INTO DotPai VALUES
