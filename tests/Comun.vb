@@ -49,12 +49,13 @@ Public Module Comun
         frm.GetType.GetMethod("tbaPrincipal_ButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {tba, New ToolBarButtonClickEventArgs(tba.Buttons(intIndice))})
     End Sub
 
-    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
-    Public Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
+    'Actúa sobre el primer formulario T que se abra después (un diálogo modal detiene la prueba hasta cerrarse)
+    Public Function AlAbrir(Of T As Form)(ByVal accion As Action(Of T)) As Timer
+        Dim lstAbiertos As New ArrayList(Application.OpenForms)
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Modal Then
+                                     If TypeOf frm Is T AndAlso frm.Visible AndAlso Not lstAbiertos.Contains(frm) Then
                                          tmr.Stop()
                                          accion(frm)
                                          Exit For
@@ -62,6 +63,12 @@ Public Module Comun
                                  Next
                              End Sub
         tmr.Start()
+        Return tmr
+    End Function
+
+    'Oprime una tecla en el control (por omisión Enter)
+    Public Sub Tecla(ByVal ctl As Control, Optional ByVal keyTecla As Keys = Keys.Enter)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(keyTecla)})
     End Sub
 
     'Primer valor de una consulta con parámetros @p0, @p1...

@@ -15,11 +15,6 @@ Public Class PruebaCompras
         Valor(modstrCnnBDDOT, "DELETE FROM DotDoc WHERE DotDoc_Prv = @p0", strCve)
     End Sub
 
-    'Oprime la tecla en el control (Enter acepta el campo)
-    Private Sub Tecla(ByVal ctl As Control, ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(k)})
-    End Sub
-
     'Alta de compras con el proveedor, la factura y el total dados (sin total, sólo la factura), lista para grabar
     Private Function Captura(ByVal strPrv As String, ByVal strFac As String, ByVal strTot As String) As frmDot_Factura
         Dim frm As New frmDot_Factura

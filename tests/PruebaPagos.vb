@@ -24,11 +24,6 @@ Public Class PruebaPagos
               "VALUES (@p0, '1', @p1, '1001', @p2, 500, 80, 500, 80, @p3)", "1" & strPrv & "1001", strPrv, New Date(2026, 3, 20), strErp)
     End Sub
 
-    'Oprime una tecla en el control (por omisión Enter)
-    Private Sub Tecla(ByVal ctl As Control, Optional ByVal keyTecla As Keys = Keys.Enter)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(keyTecla)})
-    End Sub
-
     'Alta de operaciones: proveedor, factura (Enter) y monto (Enter)
     Private Function Captura(ByVal strPrv As String, ByVal strMonto As String) As frmDot_Pago
         Dim frm As New frmDot_Pago
@@ -42,22 +37,6 @@ Public Class PruebaPagos
         End If
         Return frm
     End Function
-
-    'Actúa sobre el primer formulario T que se abra después (un diálogo modal detiene la prueba hasta cerrarse)
-    Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
-        Dim lstAbiertos As New ArrayList(Application.OpenForms)
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Visible AndAlso Not lstAbiertos.Contains(frm) Then
-                                         tmr.Stop()
-                                         accion(frm)
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
 
     'Modificar operaciones: Consultar (botón 10) y, en el diálogo de pagos, el renglón del proveedor
     Private Function Elige(ByVal strNom As String) As frmDot_ManModPagos

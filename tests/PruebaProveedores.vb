@@ -41,18 +41,6 @@ Public Class PruebaProveedores
         Return Valor(modstrCnnBDOpe, "SELECT " & strCampo & " FROM OpePrv WHERE OpePrv_Cve = @p0", strPrv)
     End Function
 
-    'Actúa sobre el primer diálogo T que se abra (un diálogo modal detiene la prueba hasta cerrarse)
-    Private Shared Function AlAbrir(Of T As Form)(ByVal accion As Action(Of T)) As Timer
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf frm Is T AndAlso frm.Modal Then tmr.Stop() : accion(frm) : Exit For
-                                 Next
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
     <Fact>
     Public Sub Alta_modificacion_y_baja_con_la_negativa_por_movimientos()
         Prepara()
