@@ -135,7 +135,7 @@ Public Class frmDot_BorrarSeguridad
             ' Reset first so that a failed query counts as an empty table and the reseed still
             ' runs.
             bolExisteInfo = False
-            cnnBDOpe2.ConnectionString = modstrCnnBDOpe
+            cnnBDOpe2.ConnectionString = modstrCnnBDDOT
             cnnBDOpe2.Open()
             strSeguridad = "SELECT * FROM DotSeguridad "
             cmdSeguridad = New SqlClient.SqlCommand(strSeguridad, cnnBDOpe2)
@@ -182,7 +182,7 @@ Public Class frmDot_BorrarSeguridad
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
-            cnnBDOpe.ConnectionString = modstrCnnBDOpe
+            cnnBDOpe.ConnectionString = modstrCnnBDDOT
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
@@ -235,7 +235,7 @@ Public Class frmDot_BorrarSeguridad
     ''' </summary>
     Private Sub Limite_Fechas()
         Try
-            cnnBDOpeFec.ConnectionString = modstrCnnBDOpe
+            cnnBDOpeFec.ConnectionString = modstrCnnBDDOT
 
             cnnBDOpeFec.Open()
 

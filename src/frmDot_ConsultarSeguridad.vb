@@ -97,7 +97,7 @@ Public Class frmDot_ConsultarSeguridad
                 Cursor.Current = Cursors.WaitCursor
                 Dim frmConsultar As New frmDot_ConsultarUsuarios
                 frmConsultar.ShowDialog()
-                txtUsuario.Text = modClaveUsuario
+                txtUsuario.Text = modClave
                 Procesa_grid()
                 Cursor.Current = Cursors.Default
             Case 3
