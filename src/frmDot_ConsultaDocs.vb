@@ -457,8 +457,8 @@ Partial Public Class frmDot_ConsultaDocs
     ''' </summary>
     Private Sub Calcular_Saldo()
         '---
-        cnnBDDot.ConnectionString = modstrCnnBDDOT
-        cnnBDDot.Open()
+        cnnBDCxp.ConnectionString = modstrcnnBDCxp
+        cnnBDCxp.Open()
         '---
         Carga_Pagos()
         '---
@@ -498,8 +498,8 @@ Partial Public Class frmDot_ConsultaDocs
             dr1("aSal") = decSal
         Next intI
         '---
-        cnnBDDot.Close()
-        cnnBDDot.Dispose()
+        cnnBDCxp.Close()
+        cnnBDCxp.Dispose()
         '---
     End Sub
 
