@@ -171,7 +171,6 @@ Partial Class frmDot_BorrarSeguridad
         '
         Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
-        Me.imlToolBar.Images.SetKeyName(0, "")
         '
         'PicLogo
         '

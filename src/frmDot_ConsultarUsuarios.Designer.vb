@@ -209,9 +209,6 @@ Partial Class frmDot_ConsultarUsuarios
         '
         Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
-        Me.imlToolBar.Images.SetKeyName(0, "")
-        Me.imlToolBar.Images.SetKeyName(1, "")
-        Me.imlToolBar.Images.SetKeyName(2, "")
         '
         'GroupBox1
         '

@@ -127,13 +127,6 @@ Partial Public Class frmDot_ManPeriodo
         '
         Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
-        Me.imlToolBar.Images.SetKeyName(0, "")
-        Me.imlToolBar.Images.SetKeyName(1, "")
-        Me.imlToolBar.Images.SetKeyName(2, "")
-        Me.imlToolBar.Images.SetKeyName(3, "")
-        Me.imlToolBar.Images.SetKeyName(4, "")
-        Me.imlToolBar.Images.SetKeyName(5, "")
-        Me.imlToolBar.Images.SetKeyName(6, "")
         '
         'GroupBox1
         '
