@@ -81,13 +81,13 @@ Public Class frmDot_ConsultaCec
     End Sub
 
     Private Sub grdCec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCec.Click, grdCec.CurrentCellChanged
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             grdCec.Select(grdCec.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdCec_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCec.DoubleClick
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -98,7 +98,7 @@ Public Class frmDot_ConsultaCec
         Ejecuta_Proceso()
         grdCec.DataSource = davCec
         lblReg.Text = davCec.Count.ToString
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             grdCec.Select(0)
         End If
     End Sub
@@ -145,7 +145,7 @@ Public Class frmDot_ConsultaCec
                 davCec = New DataView
                 davCec = dasCec.Tables("grdCec").DefaultView
                 grdCec.DataSource = davCec
-                If grdCec.CurrentRowIndex <> -1 Then
+                If davCec.Count > 0 Then
                     grdCec.Select(0)
                 End If
             End If

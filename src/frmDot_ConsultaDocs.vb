@@ -544,7 +544,7 @@ Partial Public Class frmDot_ConsultaDocs
         Ejecuta_Proceso()
         grdDoc.DataSource = davDoc
         Exhibe_Totales()
-        If grdDoc.CurrentRowIndex <> -1 Then
+        If davDoc.Count > 0 Then
             grdDoc.CurrentRowIndex = 0
             grdDoc.Select(0)
         End If

@@ -73,7 +73,7 @@ Public Class frmDot_ConsultarSeguridad
     Private Sub grdSeguridad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSeguridad.Click, grdSeguridad.DoubleClick, grdSeguridad.CurrentCellChanged
 
         ' The whole current row is highlighted instead of a single cell.
-        If grdSeguridad.CurrentRowIndex <> -1 Then grdSeguridad.Select(grdSeguridad.CurrentRowIndex)
+        If davSeguridad.Count > 0 Then grdSeguridad.Select(grdSeguridad.CurrentRowIndex)
 
     End Sub
 
@@ -178,7 +178,7 @@ Public Class frmDot_ConsultarSeguridad
         Ejecuta_Proceso()
         grdSeguridad.DataSource = davSeguridad
         ' Only a non-empty result gets its first row highlighted.
-        If grdSeguridad.CurrentRowIndex <> -1 Then grdSeguridad.Select(0)
+        If davSeguridad.Count > 0 Then grdSeguridad.Select(0)
 
     End Sub
 
@@ -402,7 +402,7 @@ Public Class frmDot_ConsultarSeguridad
                 ' directly.
                 davSeguridad = dasSeguridad.Tables("tblGrid").DefaultView
                 grdSeguridad.DataSource = davSeguridad
-                If grdSeguridad.CurrentRowIndex <> -1 Then grdSeguridad.Select(0)
+                If davSeguridad.Count > 0 Then grdSeguridad.Select(0)
             End If
 
         Catch excError As Exception

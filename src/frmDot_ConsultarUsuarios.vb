@@ -78,15 +78,15 @@ Public Class frmDot_ConsultarUsuarios
 
     Private Sub grdUsuarios_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
                    Handles grdUsuarios.CurrentCellChanged, grdUsuarios.DoubleClick, grdUsuarios.DoubleClick, grdUsuarios.Click
-        If grdUsuarios.CurrentRowIndex <> -1 Then
+        If davUsuarios.Count > 0 Then
             grdUsuarios.Select(grdUsuarios.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdUsuarios_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) _
                    Handles grdUsuarios.DoubleClick
-        ' CurrentRowIndex is -1 when the grid has no rows.
-        If grdUsuarios.CurrentRowIndex <> -1 Then
+        ' Checked on the view: Mono leaves CurrentRowIndex at 0, not -1, when the grid has no rows.
+        If davUsuarios.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -121,7 +121,7 @@ Public Class frmDot_ConsultarUsuarios
             If Not dasUsuarios Is Nothing Then
                 grdUsuarios.DataSource = dasUsuarios.Tables("SegUsuarios")
                 davUsuarios = dasUsuarios.Tables("SegUsuarios").DefaultView
-                If grdUsuarios.CurrentRowIndex <> -1 Then
+                If davUsuarios.Count > 0 Then
                     grdUsuarios.Select(0)
                 End If
             End If
