@@ -111,7 +111,7 @@ FROM CntCat WHERE length(CntCat_Clave) >= 4 ORDER BY CntCat_Clave COLLATE "C";
 CREATE VIEW vwChpSatBan AS
 SELECT CntSatBan_Cve AS aCve, CntSatBan_Nom AS aNom FROM CntSatBan ORDER BY 1;
 
-INSERT INTO CntPrm (CntPrm_Cve, CntPrm_Iva0, CntPrm_Iva1, CntPrm_Iva2, CntPrm_Iva3) VALUES ('0001', 16, 8, 11, 0);
+INSERT INTO CntPrm (CntPrm_Cve, CntPrm_Iva0, CntPrm_Iva1, CntPrm_Iva2, CntPrm_Iva3) VALUES ('0001', 16, 8, 0, 0);
 
 INSERT INTO CntCatMon VALUES
 ('MXN', 'PESO MEXICANO'), ('USD', 'DOLAR AMERICANO'), ('EUR', 'EURO'), ('CAD', 'DOLAR CANADIENSE'),
