@@ -207,6 +207,7 @@ Public Class frmDot_AltaCtaContab
             Case 19
                 modCta = strCtaContab
                 modDes = txtDesc.Text
+                Asignar_VecCC() 'Lleva al vector las casillas marcadas, que Exhibir_VecCC repone al regresar
                 Dim frmACC As New frmDot_AsignarCec
                 frmACC.ShowDialog()
                 Exhibe_grid()
@@ -1432,7 +1433,7 @@ Public Class frmDot_AltaCtaContab
                 davCec = dasCec.Tables("grdCen").DefaultView
                 grdCen.DataSource = davCec
 
-                If grdCen.CurrentRowIndex <> -1 Then
+                If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If
             End If

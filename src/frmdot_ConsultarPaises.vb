@@ -142,7 +142,6 @@ Public Class frmDot_ConsultarPaises
             dapCiudades.Fill(dasCiudades, "tblCiu")
             If dasCiudades IsNot Nothing Then
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
-                grdCiudades.TableStyles.Add(Me.DataGridTableStyle1)
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
                 If davCiudades.Count > 0 Then grdCiudades.Select(0)
             End If
