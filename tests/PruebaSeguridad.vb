@@ -20,26 +20,13 @@ Public Class PruebaSeguridad
         frm.GetType.GetMethod(strMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, objArgs)
     End Sub
 
-    'Atiende el primer formulario T (modal) que se muestre y luego lo cierra
-    Private Sub AlAbrir(Of T As Form)(ByVal accion As Action(Of T))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If TypeOf frm Is T AndAlso frm.Visible Then
-                                         tmr.Stop()
-                                         accion(CType(frm, T))
-                                         frm.Close()
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
-
     'Reporte que muestra el visor al imprimir
     Private Function Reporte(ByVal accion As Action) As ReportDocument
         Dim cyr As ReportDocument = Nothing
-        AlAbrir(Of frmDot_ImpReportes)(Sub(f) cyr = f.CrystalReportViewer1.ReportSource)
+        AlAbrir(Of frmDot_ImpReportes)(Sub(f)
+                                            cyr = f.CrystalReportViewer1.ReportSource
+                                            f.Close()
+                                        End Sub)
         accion()
         Return cyr
     End Function
@@ -145,6 +132,10 @@ Public Class PruebaSeguridad
             Boton(frm, 2)
             Assert.Equal(9D, CDec(Valor(modstrcnnBDCnt, "SELECT CntPrm_Iva1 FROM CntPrm WHERE CntPrm_Cve = '0001'")))
             Assert.False(frm.Visible)
+            Dim frmCaptura As New frmDot_Factura
+            frmCaptura.Show()
+            Assert.Equal({"9%", "Tasa del 9%"}, {frmCaptura.rad2.Text, frmCaptura.lblIva1.Text})
+            frmCaptura.Close()
             frm = New frmDot_ManParametros
             frm.Show()
             Assert.Equal("9.00", frm.txtIva1.Text)
