@@ -81,13 +81,13 @@ Public Class frmDot_ConsultaCec
     End Sub
 
     Private Sub grdCec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCec.Click, grdCec.CurrentCellChanged
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             grdCec.Select(grdCec.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdCec_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCec.DoubleClick
-        If grdCec.CurrentRowIndex <> -1 Then
+        If davCec.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
