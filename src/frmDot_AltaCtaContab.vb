@@ -111,6 +111,9 @@ Public Class frmDot_AltaCtaContab
     Private Sub frmCnt_AltaCtaContab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
+        ' En Mono la caja trae un ContextMenu propio que tapa el ContextMenuStrip del diseñador
+        txtCodAgr.ContextMenu = Nothing
+        txtMon.ContextMenu = Nothing
 
         modClaveCnt = ""
         strCuenta = ""

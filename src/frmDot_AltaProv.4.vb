@@ -16,6 +16,9 @@ Partial Public Class frmDot_AltaProv
     Private Sub frmCom_AltaProveedores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
+        ' En Mono la caja trae un ContextMenu propio que tapa el ContextMenuStrip del diseñador
+        txtCveSat.ContextMenu = Nothing
+        txtcc1y.ContextMenu = Nothing
         modClaveIva = ""
         strGrupo = ""
         strTipo = " "

@@ -122,6 +122,7 @@ Public Class frmDot_CatCtaDesMay
     End Sub
 
     Private Sub Procesa_grid()
+        grdCuenta.DataSource = Nothing
         Ejecuta_Proceso()
         grdCuenta.DataSource = davCuenta
         If davCuenta.Count > 0 Then

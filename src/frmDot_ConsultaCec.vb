@@ -95,6 +95,7 @@ Public Class frmDot_ConsultaCec
 
 #Region " --- Cosas del Grid --- "
     Private Sub Procesa_grid()
+        grdCec.DataSource = Nothing
         Ejecuta_Proceso()
         grdCec.DataSource = davCec
         lblReg.Text = davCec.Count.ToString

@@ -541,6 +541,7 @@ Partial Public Class frmDot_ConsultaDocs
     ''' there is one.
     ''' </summary>
     Private Sub Procesa_grid()
+        grdDoc.DataSource = Nothing
         Ejecuta_Proceso()
         grdDoc.DataSource = davDoc
         Exhibe_Totales()

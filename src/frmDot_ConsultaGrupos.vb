@@ -110,6 +110,7 @@ Public Class frmDot_ConsultaGrupos
 #Region "Procesos"
 
     Private Sub Procesa_grid()
+        grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
         If davGpo.Count > 0 Then grdGpo.Select(0)

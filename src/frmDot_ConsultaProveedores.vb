@@ -418,6 +418,7 @@ Partial Public Class frmDot_ConsultaProveedores
     Private Sub Procesa_grid()
 
         ' Ejecuta el proceso de instrucciones dinámicas SQL
+        grdPrv.DataSource = Nothing
         Ejecuta_Proceso()
 
         'Exhibe el grid

@@ -119,6 +119,7 @@ Public Class frmDot_ConsultaSelecciones
     End Sub
 
     Private Sub Procesa_grid()
+        grdSel.DataSource = Nothing
         Call Ejecuta_Proceso()
         grdSel.DataSource = davSel
         If davSel.Count > 0 Then

@@ -104,6 +104,7 @@ Public Class frmDot_ConsultarBcoSat
     End Sub
 
     Private Sub Procesa_grid()
+        Me.grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         Me.grdGpo.DataSource = Me.davGpo
         If davGpo.Count > 0 Then

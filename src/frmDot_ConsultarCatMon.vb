@@ -123,6 +123,7 @@ Public Class frmDot_ConsultarCatMon
 
     Private Sub Procesa_grid()
         'Ejecuta el filtro
+        grdConc.DataSource = Nothing
         Ejecuta_Filtro()
 
         'Exhibe el grid

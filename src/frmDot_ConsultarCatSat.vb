@@ -94,6 +94,7 @@ Public Class frmDot_ConsultarCatSat
     End Sub
 
     Private Sub Procesa_grid()
+        Me.grdConc.DataSource = Nothing
         Call Ejecuta_Filtro()
         Me.grdConc.DataSource = davConc
         Me.lblReg.Text = davConc.Count.ToString

@@ -617,6 +617,7 @@ Private Sub Leer_Prv()
 End Sub
 
 Private Sub Procesa_grid()
+	grdDot.DataSource = Nothing
 	Ejecuta_Proceso()
 	grdDot.DataSource = davDot
 	' The first row is selected only when the view has rows.

@@ -419,6 +419,7 @@ Public Class frmDot_ConsultarDocs
     ''' </summary>
     Private Sub Procesa_grid()
 
+        grdDot.DataSource = Nothing
         Ejecuta_Proceso()
         grdDot.DataSource = davDot
         lblNumReg.Text = davDot.Count.ToString

@@ -175,6 +175,7 @@ Public Class frmDot_ConsultarSeguridad
 
     Private Sub Procesa_grid()
 
+        grdSeguridad.DataSource = Nothing
         Ejecuta_Proceso()
         grdSeguridad.DataSource = davSeguridad
         ' Only a non-empty result gets its first row highlighted.

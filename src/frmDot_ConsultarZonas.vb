@@ -91,6 +91,7 @@ Public Class frmDot_ConsultarZonas
         End If
     End Sub
     Private Sub Procesa_grid()
+        grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
         If davGpo.Count > 0 Then

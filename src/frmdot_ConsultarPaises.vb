@@ -90,6 +90,7 @@ Public Class frmDot_ConsultarPaises
     End Sub
 
     Private Sub Procesa_grid()
+        grdCiudades.DataSource = Nothing
         Ejecuta_Proceso()
         grdCiudades.DataSource = davCiudades
         ' Highlights the first match after each refilter and skips an empty result.

@@ -71,6 +71,24 @@ Public Module Comun
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(keyTecla)})
     End Sub
 
+    'Clic derecho en el control, como lo entrega el sistema (WM_CONTEXTMENU); un ContextMenu propio de
+    'la caja abriría en lugar de su ContextMenuStrip y detendría la prueba
+    Public Sub ClicDerecho(ByVal ctl As Control)
+        Assert.Null(GetType(Control).GetField("context_menu", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ctl))
+        Mensaje(ctl, &H7B, ctl.Handle, New IntPtr(-1))
+    End Sub
+
+    'Teclea el texto en el control, carácter por carácter (WM_CHAR)
+    Public Sub Escribe(ByVal ctl As Control, ByVal strTexto As String)
+        For Each chrTecla As Char In strTexto
+            Mensaje(ctl, &H102, New IntPtr(AscW(chrTecla)), IntPtr.Zero)
+        Next
+    End Sub
+
+    Private Sub Mensaje(ByVal ctl As Control, ByVal intMsg As Integer, ByVal ptrW As IntPtr, ByVal ptrL As IntPtr)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {Message.Create(ctl.Handle, intMsg, ptrW, ptrL)})
+    End Sub
+
     'Primer valor de una consulta con parámetros @p0, @p1...
     Public Function Valor(ByVal strCnn As String, ByVal strSql As String, ByVal ParamArray objValores() As Object) As Object
         Using cnn As New SqlConnection(strCnn), cmd As New SqlCommand(strSql, cnn)

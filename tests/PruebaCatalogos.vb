@@ -129,7 +129,17 @@ Public Class PruebaCatalogos
                                           Boton(f, 1)
                                       End Sub)
         Boton(frm, 19)
-        frm.txtCodAgr.Text = "102.01"
+        'El código SAT se elige en su consulta, desde el menú del clic derecho
+        AlAbrir(Of frmDot_ConsultarCatSat)(Sub(f)
+                                               Dim davSat As DataView = f.grdConc.DataSource
+                                               For intI As Integer = 0 To davSat.Count - 1
+                                                   If davSat(intI)("aCve").ToString = "102.01" Then f.grdConc.CurrentRowIndex = intI
+                                               Next
+                                               Boton(f, 4)
+                                           End Sub)
+        ClicDerecho(frm.txtCodAgr)
+        Assert.True(frm.cmsCatSat.Visible)
+        frm.ConCatSat.PerformClick()
         frm.txtDesc.Text = "Bancos"
         frm.cmbNat.SelectedIndex = 1
         Boton(frm, 8)

@@ -47,8 +47,12 @@ Public Class PruebaSeguridad
         frm.CmbTipo.SelectedIndex = 1
         frm.dtpFecha1.Value = New Date(2001, 1, 11)
         Assert.Equal({"2", "2"}, {dav.Count.ToString, frm.lblRegistros.Text})
+        'Un filtro sin renglones y de vuelta a todos: el primer renglón queda marcado
+        frm.txtUsuario.Text = "7199"
+        Assert.Equal(0, dav.Count)
         frm.txtUsuario.Text = ""
         Assert.True(dav.Count > 2)
+        Assert.True(frm.grdSeguridad.IsSelected(0))
         frm.Close()
     End Sub
 
@@ -126,11 +130,14 @@ Public Class PruebaSeguridad
         Prepara()
         Dim frm As New frmDot_ManParametros
         frm.Show()
+        Dim strIva0 As String = frm.txtIva0.Text
         Dim strIva1 As String = frm.txtIva1.Text
         Try
+            frm.txtIva0.Text = ""
+            Escribe(frm.txtIva0, "15.5.")
             frm.txtIva1.Text = "9"
             Boton(frm, 2)
-            Assert.Equal(9D, CDec(Valor(modstrcnnBDCnt, "SELECT CntPrm_Iva1 FROM CntPrm WHERE CntPrm_Cve = '0001'")))
+            Assert.Equal("15.50|9.00", Valor(modstrcnnBDCnt, "SELECT CntPrm_Iva0 || '|' || CntPrm_Iva1 FROM CntPrm WHERE CntPrm_Cve = '0001'"))
             Assert.False(frm.Visible)
             Dim frmCaptura As New frmDot_Factura
             frmCaptura.Show()
@@ -138,14 +145,14 @@ Public Class PruebaSeguridad
             frmCaptura.Close()
             frm = New frmDot_ManParametros
             frm.Show()
-            Assert.Equal("9.00", frm.txtIva1.Text)
+            Assert.Equal({"15.50", "9.00"}, {frm.txtIva0.Text, frm.txtIva1.Text})
             frm.txtIva1.Text = "7"
             frm.txtIva2.Text = ""
             Boton(frm, 2)
             Assert.True(frm.Visible)
             Assert.Equal(9D, CDec(Valor(modstrcnnBDCnt, "SELECT CntPrm_Iva1 FROM CntPrm WHERE CntPrm_Cve = '0001'")))
         Finally
-            Valor(modstrcnnBDCnt, "UPDATE CntPrm SET CntPrm_Iva1 = @p0 WHERE CntPrm_Cve = '0001'", CDec(strIva1))
+            Valor(modstrcnnBDCnt, "UPDATE CntPrm SET CntPrm_Iva0 = @p0, CntPrm_Iva1 = @p1 WHERE CntPrm_Cve = '0001'", CDec(strIva0), CDec(strIva1))
             Conexiones_Ano()
         End Try
     End Sub
@@ -173,8 +180,8 @@ Public Class PruebaSeguridad
     <Fact>
     Public Sub Centros_de_costo_filtra_imprime_y_elige()
         Prepara()
-        Valor(modstrcnnBDCnt, "DELETE FROM CntCec WHERE CntCec_Clave IN ('T71', 'T72')")
-        Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('T71', 'PRUEBA SEG UNO'), ('T72', 'PRUEBA SEG DOS')")
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCec WHERE CntCec_Clave IN ('071', '072')")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('071', 'PRUEBA SEG UNO'), ('072', 'PRUEBA SEG DOS')")
         Dim frm As New frmDot_ConsultaCec
         frm.Show()
         frm.txtNombre.Text = "PRUEBA SEG"
@@ -183,7 +190,7 @@ Public Class PruebaSeguridad
         Assert.IsType(Of cyrCec)(cyr)
         Assert.Equal(2, cyr.Datos.Rows.Count)
         Boton(frm, 4)
-        Assert.Equal("T71", modClaveCec)
+        Assert.Equal("071", modClaveCec)
         Assert.False(frm.Visible)
     End Sub
 

@@ -6,7 +6,7 @@ Namespace ControlTextBoxDecimal
         Inherits TextBox
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             If e.KeyChar = "."c Then
-                If Text.Replace(SelectedText, "").Contains(".") Then e.Handled = True
+                If Text.Remove(SelectionStart, SelectionLength).Contains(".") Then e.Handled = True
             ElseIf Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
             End If
