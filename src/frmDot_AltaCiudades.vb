@@ -301,6 +301,7 @@ Public Class frmDot_AltaCiudades
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
+        Leer_Trans()
     End Sub
     Private Sub Actualiza_datos()
         '---------------------------------------------
@@ -408,5 +409,26 @@ Public Class frmDot_AltaCiudades
         End Select
     End Sub
     Private Sub Leer_Trans()
+        '-------------------------------------------
+        'Verifica si la ciudad está asignada a un proveedor
+        '-------------------------------------------
+        Try
+            bolExiste = False
+            cnnBDOpeTrans.ConnectionString = modstrCnnBDOpe
+            cnnBDOpeTrans.Open()
+            strTrans = "SELECT * FROM OpePrv WHERE OpePrv_Ciu = " & PreparaStr(txtClaveCiudad.Text.Trim)
+            cmdTrans = New SqlCommand(strTrans, cnnBDOpeTrans)
+            cmdTrans.Parameters.AddRange(lstParametros.ToArray)
+            darTrans = cmdTrans.ExecuteReader
+            bolExiste = darTrans.HasRows
+        Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString)
+        Finally
+            lstParametros.Clear()
+            cmdTrans.Dispose()
+            If darTrans IsNot Nothing Then darTrans.Close()
+            cnnBDOpeTrans.Close()
+            cnnBDOpeTrans.Dispose()
+        End Try
     End Sub
 End Class

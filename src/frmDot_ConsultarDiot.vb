@@ -365,7 +365,7 @@ End Sub
                PBar1.PerformStep()
                strLinea = ""
                Try
-                   dr1 = dasDot.Tables("tabDot").Rows(intI)
+                   dr1 = davDot(intI).Row
                    Try
                        strCvePrv = dr1.Item("aPrv")
                        strNomPrv = dr1.Item("aNom")

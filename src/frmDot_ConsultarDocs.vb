@@ -145,8 +145,9 @@ Public Class frmDot_ConsultarDocs
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
         ' Cleared so that closing the form without choosing a row leaves the caller with an empty
-        ' document key (modClaveDoc, which the callers read).
+        ' document key and supplier (modClaveDoc and modClavePrv, which the callers read).
         modClaveDoc = ""
+        modClavePrv = ""
         ' bLoad is still True here, so the month and date handlers skip their reloads while the
         ' filters are reset.
         Inicializar_filtros()
@@ -442,6 +443,7 @@ Public Class frmDot_ConsultarDocs
         lblTotal.Text = Format(decSal, "#,##0.00").ToString
         If davDot.Count = 0 Then
         Else
+            grdDot.CurrentRowIndex = 0
             grdDot.Select(0)
         End If
     End Sub

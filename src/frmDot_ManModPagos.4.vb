@@ -258,7 +258,7 @@ Partial Public Class frmDot_ManModPagos
         End Try
     End Sub
     ''' <summary>
-    ''' Loads the amounts of the invoice by running strDoc as Leer_Doc left it. Leer_Doc must
+    ''' Loads the date and amounts of the document by running strDoc as Leer_Doc left it. Leer_Doc must
     ''' therefore run first for the same supplier and invoice.
     ''' </summary>
     Private Sub Leer_Fac()
@@ -274,6 +274,11 @@ Partial Public Class frmDot_ManModPagos
             If darDoc.HasRows = True Then
                 If darDoc.Read() Then
 
+                    Try
+                        dtpFec.Value = CDate(darDoc.GetDateTime(4))
+                    Catch ex As Exception
+                        dtpFec.Value = CDate(Today.Date)
+                    End Try
                     Try
                         ' Each column is read in its own Try, so a NULL, which GetDecimal throws
                         ' on, becomes 0 without losing the other fields.

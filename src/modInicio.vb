@@ -38,12 +38,22 @@ Module modInicio
 
     ''' <summary>
     ''' Pide el año de operación; fija las conexiones de BDCnt y BDDot del año y lee las tasas de IVA.
+    ''' Si el diálogo se cierra sin un año aceptado, quedan el año y las bases que había.
     ''' </summary>
     Function Selecciona_Ano() As Boolean
+        Dim strVigentes() As String = {modAno, modstrBDOPE, modstrBDCnt, modstrBDDOT, modstrCnnBDOpe}
         modstrCnnBDOpe = ""
         Dim frmAno As New frmDot_AnoOperacion
         frmAno.ShowDialog()
-        If modstrCnnBDOpe = "" Then Return False
+        'Un año cuya base no abrió deja su error en la caja del año
+        If modstrCnnBDOpe = "" OrElse frmAno.ErrorProv.GetError(frmAno.cmbAno) <> "" Then
+            modAno = strVigentes(0)
+            modstrBDOPE = strVigentes(1)
+            modstrBDCnt = strVigentes(2)
+            modstrBDDOT = strVigentes(3)
+            modstrCnnBDOpe = strVigentes(4)
+            Return False
+        End If
         Conexiones_Ano()
         Return True
     End Function

@@ -28,19 +28,22 @@ Public Class PruebaArranque
     End Sub
 
     <Fact>
-    Public Sub Ano_existente_abre_y_ano_sin_base_se_rechaza()
+    Public Sub Ano_sin_base_se_rechaza_y_cerrar_deja_el_vigente_y_ano_existente_abre()
         Prepara()
-        Dim frmAno As New frmDot_AnoOperacion
-        frmAno.Show()
-        frmAno.cmbAno.Text = "2001"
-        frmAno.btnAceptar.PerformClick()
-        Assert.True(frmAno.Visible)
+        AlAbrir(Of frmDot_AnoOperacion)(Sub(f)
+                                            f.cmbAno.Text = "2001"
+                                            f.btnAceptar.PerformClick()
+                                            f.Close()
+                                        End Sub)
+        Assert.False(Selecciona_Ano())
         Assert.Contains("No puede abrir la Base de Datos", String.Join("|", Mensajes))
-        frmAno.cmbAno.Text = "2026"
-        frmAno.btnAceptar.PerformClick()
-        Assert.False(frmAno.Visible)
-        Assert.Equal("BDOpe__2026", modstrBDOPE)
-        Conexiones_Ano()
+        Assert.Equal({"2026", "BDOpe__2026", "BDCnt__2026"}, {modAno, modstrBDOPE, modstrBDCnt})
+        Assert.Contains("BDOpe__2026", modstrCnnBDOpe)
+        AlAbrir(Of frmDot_AnoOperacion)(Sub(f)
+                                            f.cmbAno.Text = "2026"
+                                            f.btnAceptar.PerformClick()
+                                        End Sub)
+        Assert.True(Selecciona_Ano())
         Assert.Equal(16D, mIva0)
     End Sub
 End Class

@@ -36,6 +36,15 @@ Public Class PruebaCatalogos
         frm.cstrNombrePais.Text = "México"
         Boton(frm, 9)
         Assert.Equal("México", Valor(modstrCnnBDOpe, "SELECT OpeCiu_Pai FROM OpeCiu WHERE OpeCiu_Cve = 'C91'"))
+        'Con un proveedor en la ciudad no hay baja
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = '79091'; INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Nom, OpePrv_Ciu) VALUES ('79091', 'PROVEEDOR DE TEPIC', 'C91')")
+        frm.txtClaveCiudad.Text = "C91"
+        Boton(frm, 13)
+        Assert.Equal("Tepic", Valor(modstrCnnBDOpe, "SELECT OpeCiu_Ciu FROM OpeCiu WHERE OpeCiu_Cve = 'C91'"))
+        Assert.Contains("Ya está asignado a un proveedor", String.Join("|", Mensajes))
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = '79091'")
+        Mensajes.Clear()
+        Boton(frm, 11)
         frm.txtClaveCiudad.Text = "C91"
         Boton(frm, 13)
         Assert.Null(Valor(modstrCnnBDOpe, "SELECT OpeCiu_Ciu FROM OpeCiu WHERE OpeCiu_Cve = 'C91'"))

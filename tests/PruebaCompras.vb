@@ -197,9 +197,12 @@ Public Class PruebaCompras
 
     <Fact>
     Public Sub Diot_del_mes_escribe_un_renglon_por_proveedor_imprime_y_lo_abre()
-        'Factura y pagos de marzo: proveedor nacional (04) con actos al 16% y retención, extranjero (05) de importación
+        'Pagos de marzo (la factura de 500 cuenta sólo por su pago): proveedor nacional (04) con actos al 16% y
+        'retención, extranjero (05) de importación
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
+        Proveedor("80010", "85")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800105012', '1', '80010', '5012', '20260312', 300)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
@@ -219,8 +222,15 @@ Public Class PruebaCompras
         frm.txtArch.Text = "DiotPrueba"
         Boton(frm, 12)
         Dim strLineas() As String = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))
-        Assert.Contains(String.Join("|", {"04", "85", "RFC80008", "", "", "", "", "1500", "", "", "", "", "", "", "", "", "", "", "40", ""}) & "|", strLineas)
+        Assert.Contains(String.Join("|", {"04", "85", "RFC80008", "", "", "", "", "1000", "", "", "", "", "", "", "", "", "", "", "40", ""}) & "|", strLineas)
         Assert.Contains(String.Join("|", {"05", "85", "", "RFC80009", "PROVEEDOR 80009", "US", "ESTADOUNIDENSE", "", "", "", "", "2000", "", "", "", "300", "", "", "", ""}) & "|", strLineas)
+        'Con el filtro por nombre, el archivo lleva sólo al proveedor filtrado (uno que no es el primer renglón)
+        Dim strFiltrado As String = If(CType(frm.grdDot.DataSource, DataView).Table.Rows(0)("aPrv").ToString = "80008", "80010", "80008")
+        frm.txtNombre.Text = "PROVEEDOR " & strFiltrado
+        Boton(frm, 12)
+        strLineas = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))
+        Assert.Single(strLineas)
+        Assert.StartsWith("04|85|RFC" & strFiltrado & "|", strLineas(0))
 
         Dim strReporte As String = ""
         AlAbrir(Of frmDot_ImpReportes)(Sub(frmR)

@@ -95,15 +95,16 @@ Public Class PruebaPagos
         Dim strNom As String = Factura("90603")
         Pago("90603", "DOT")
         Dim frm As frmDot_ManModPagos = Elige(strNom)
+        Assert.Equal(New Date(2026, 3, 20), frm.dtpFec.Value.Date)
         Assert.Equal("580.00", frm.txtTot.Text)
         Assert.Equal("580.00", frm.lblTotTot.Text)
-        frm.dtpFec.Value = New Date(2026, 4, 2)
         'Un monto nuevo se prorratea con el importe de la factura, no con el del pago
         frm.txtTot.Text = "290"
         Tecla(frm.txtTot)
         Assert.Equal("1,160.00", frm.lblImp.Text)
         Assert.Equal("580.00", frm.lblSal.Text)
         Assert.Equal("250.00", frm.txtVa15.Text)
+        frm.dtpFec.Value = New Date(2026, 4, 2)
         Boton(frm, 2)
         Assert.Equal(New Date(2026, 4, 2), CDate(Valor(modstrCnnBDDOT, "SELECT DotDoc_Fec FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Tip = '1'", "90603")))
         Assert.Equal(870D, CDec(Valor(modstrCnnBDDOT, "SELECT aSal FROM vwDoc WHERE aPrv = @p0", "90603")))
@@ -122,6 +123,34 @@ Public Class PruebaPagos
         Boton(frm, 4)
         Assert.Equal(0, CInt(Valor(modstrCnnBDDOT, "SELECT count(*) FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Tip = '1'", "90604")))
         Assert.Equal("B", Valor(modstrCnnBDDOT, "SELECT DotSeguridad_Tipo FROM DotSeguridad WHERE DotSeguridad_Actividad LIKE @p0", "Baja: Pago 1001,%90604%"))
+    End Sub
+
+    'Consultar pagos devuelve el renglón marcado; cerrada sin elegir, tras Cancelar no deja pago que borrar
+    <Fact>
+    Public Sub Consulta_de_pagos_devuelve_el_marcado_y_cerrada_sin_eleccion_no_deja_que_borrar()
+        Dim strNom As String = Factura("90609")
+        Pago("90609", "DOT")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_Iva15, DotDoc_VaTot, DotDoc_IvaTot, DotDoc_Erp) " &
+              "VALUES ('0906091002', '0', '90609', '1002', '20260311', 100, 16, 100, 16, 'DOT'), ('1906091002', '1', '90609', '1002', '20260321', 100, 16, 100, 16, 'DOT')")
+        Dim strMarcado As String = ""
+        modCvePrv = ""
+        Dim frm As New frmDot_ManModPagos
+        frm.Show()
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              frmC.txtNombre.Text = strNom
+                                              Dim davPag As DataView = frmC.grdDot.DataSource
+                                              For intI As Integer = 0 To davPag.Count - 1
+                                                  If frmC.grdDot.IsSelected(intI) Then strMarcado &= davPag(intI)("aDoc").ToString.Trim
+                                              Next
+                                              Boton(frmC, 4)
+                                          End Sub)
+        Boton(frm, 10)
+        Assert.Equal(strMarcado, frm.txtFac.Text)
+        Boton(frm, 6)
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC) frmC.Close())
+        Boton(frm, 10)
+        Assert.Equal("", frm.txtPrv.Text)
+        Assert.False(frm.tbaPrincipal.Buttons(4).Enabled)
     End Sub
 
     'Consultar proveedores (menú de la caja del proveedor) lo carga con los nombres de su cuenta en BDCnt;

@@ -106,7 +106,8 @@ CREATE VIEW vwCdx AS
 SELECT aPrv, aDoc, count(*)::integer AS aNum, sum(aTotal) AS aTot, max(aFec) AS aFec
 FROM vwDot WHERE aTip = '1' GROUP BY aPrv, aDoc;
 
--- DIOT: a month's documents (invoices and payments) by supplier (one row per supplier, year and month). The text columns
+-- DIOT: a month's paid operations (the payments of Alta de operaciones con terceros, DotDoc_Tip '1'; an invoice
+-- counts through its payment) by supplier (one row per supplier, year and month). The text columns
 -- are filled by the program from OpePrv; the 15/10 columns hold the first and second VAT rates.
 CREATE VIEW vwDiot AS
 SELECT d.DotDoc_Prv AS aCve, d.DotDoc_Prv AS aPrv, ''::varchar(100) AS aNom, ''::varchar(2) AS aTte,
@@ -120,6 +121,7 @@ SELECT d.DotDoc_Prv AS aCve, d.DotDoc_Prv AS aPrv, ''::varchar(100) AS aNom, '':
        sum(d.DotDoc_VaEx) AS aVaEx, sum(d.DotDoc_IvaRet) AS aIvaRet, sum(d.DotDoc_IvaDevDsc) AS aIvDvDc,
        to_char(d.DotDoc_Fec, 'YYYY') AS aAno, to_char(d.DotDoc_Fec, 'FMMM') AS aMes, max(d.DotDoc_Fec) AS aFec
 FROM DotDoc d
+WHERE d.DotDoc_Tip = '1'
 GROUP BY d.DotDoc_Prv, to_char(d.DotDoc_Fec, 'YYYY'), to_char(d.DotDoc_Fec, 'FMMM');
 
 INSERT INTO DotPai VALUES
