@@ -14,6 +14,9 @@ End Class
 Public Class cyrPag
     Inherits ReportDocument
 End Class
+Public Class cyrDocsCxp
+    Inherits ReportDocument
+End Class
 Public Class cyrCiudades
     Inherits ReportDocument
 End Class

@@ -3,6 +3,7 @@ Public Class frmDot_ImpReportes
     Dim cyrReporte1 As New cyrGrupos
     Dim cyrReporte3 As New cyrDocs
     Dim cyrReporte4 As New cyrPag
+    Dim cyrReporte33 As New cyrDocsCxp
     Dim cyrReporte6 As New cyrProveedores
     Dim cyrReporte8 As New cyrProveedores2
     Dim cyrReporte41 As New cyrCuentas3
@@ -126,6 +127,19 @@ Public Class frmDot_ImpReportes
                     cyrReporte3.SetParameterValue("Act10", "Act" & Format(mIva1, "##"))
                     cyrReporte3.SetParameterValue("Iva10", "Iva" & Format(mIva1, "##"))
                     Me.CrystalReportViewer1.ReportSource = cyrReporte3
+                    Me.CrystalReportViewer1.Zoom(1)
+                Catch exc As Exception
+                    MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
+            Case 33
+                ' Reporte de Documentos por pagar del proveedor (diálogo de Cuentas por pagar)
+                Try
+                    davCdx = modDataView
+                    Convierte_DataView_en_Tabla()
+                    cyrReporte33.SetDataSource(datTabla)
+                    cyrReporte33.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                    cyrReporte33.SetParameterValue("Proveedor", modClavePrv & "  " & modNomPrv)
+                    Me.CrystalReportViewer1.ReportSource = cyrReporte33
                     Me.CrystalReportViewer1.Zoom(1)
                 Catch exc As Exception
                     MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

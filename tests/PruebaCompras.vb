@@ -206,16 +206,16 @@ Public Class PruebaCompras
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
+        Dim strDir As String = CurDir()
+
+        Dim frm As New frmDot_ConsultarDiot
         'El editor (programfiles\...\notepad.exe) se sustituye por uno que anota qué abrió y dónde
         Dim strPf As String = Path.Combine(Path.GetTempPath, "pf80008")
-        Dim strEditor As String = Path.Combine(strPf, "Utilerias SIERRA", "Utilerias de Base de Datos SQL", "notepad.exe")
+        Dim strEditor As String = strPf & frm.GetType.GetField("strDirUti", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm).Replace("\", "/") & "/notepad.exe"
         Directory.CreateDirectory(Path.GetDirectoryName(strEditor))
         File.WriteAllText(strEditor, "#!/bin/sh" & vbLf & "echo ""$1 $(pwd)"" > " & strPf & "/abierto" & vbLf)
         Process.Start("chmod", "+x """ & strEditor & """").WaitForExit()
         Environment.SetEnvironmentVariable("programfiles", strPf)
-        Dim strDir As String = CurDir()
-
-        Dim frm As New frmDot_ConsultarDiot
         frm.Show()
         frm.cmbMes.SelectedIndex = 2
         Assert.Equal(2, CType(frm.grdDot.DataSource, DataView).Table.Select("aPrv IN ('80008', '80009')").Length)

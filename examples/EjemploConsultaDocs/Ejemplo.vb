@@ -7,10 +7,14 @@ Imports QuaneNix
 ''' </summary>
 Module Ejemplo
     Sub Main(ByVal args() As String)
-        'Conexiones que deja el arranque del sistema
+        'Conexiones y usuario que deja el arranque del sistema
         claseLicenciamiento.Leer_servidor()
+        modstrCnnBDSEG = Cadena_Conexion("BDSeg")
         modstrcnnBDCxp = Cadena_Conexion("BDCxp")
         modstrCnnBDDOT = Cadena_Conexion("BDDot_" & modClaveLicencia)
+        Dim frmAcceso As New frmDot_Acceso
+        frmAcceso.ShowDialog()
+        If modPassword <> "True" Then Exit Sub
 
         modClavePrv = args(0)
         modNomPrv = args(1)
