@@ -201,8 +201,8 @@ Public Class PruebaCompras
         'retención, extranjero (05) de importación
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
-        Proveedor("80010", "85")
-        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800105012', '1', '80010', '5012', '20260312', 300)")
+        Proveedor("80011", "85")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800115012', '1', '80011', '5012', '20260312', 300)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
@@ -225,7 +225,7 @@ Public Class PruebaCompras
         Assert.Contains(String.Join("|", {"04", "85", "RFC80008", "", "", "", "", "1000", "", "", "", "", "", "", "", "", "", "", "40", ""}) & "|", strLineas)
         Assert.Contains(String.Join("|", {"05", "85", "", "RFC80009", "PROVEEDOR 80009", "US", "ESTADOUNIDENSE", "", "", "", "", "2000", "", "", "", "300", "", "", "", ""}) & "|", strLineas)
         'Con el filtro por nombre, el archivo lleva sólo al proveedor filtrado (uno que no es el primer renglón)
-        Dim strFiltrado As String = If(CType(frm.grdDot.DataSource, DataView).Table.Rows(0)("aPrv").ToString = "80008", "80010", "80008")
+        Dim strFiltrado As String = If(CType(frm.grdDot.DataSource, DataView).Table.Rows(0)("aPrv").ToString = "80008", "80011", "80008")
         frm.txtNombre.Text = "PROVEEDOR " & strFiltrado
         Boton(frm, 12)
         strLineas = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))
