@@ -231,9 +231,7 @@ Partial Public Class frmDot_ManModPagos
                         ' invoice. For supplier "00042" and invoice "1234" it is "1000421234".
                         ' Proceso_Tot builds the same key with prefix "0".
                         strClave = "1" & txtPrv.Text.Trim & txtFac.Text.Trim
-                        ' This path finds the document by DotDoc_Cve, while Proceso_Fac finds it
-                        ' by DotDoc_Con.
-                        strDoc = "SELECT * FROM DotDoc WHERE DotDoc_Cve = " + PreparaStr(strClave)
+                        strDoc = "SELECT * FROM DotDoc WHERE DotDoc_Con = " + PreparaStr(modIntCon)
                         Call Leer_Fac()
                         ' When the document exists, only the date stays editable. The rate frame,
                         ' amounts group and total are locked, and Save is enabled.

@@ -125,7 +125,8 @@ Public Class PruebaPagos
         Assert.Equal("B", Valor(modstrCnnBDDOT, "SELECT DotSeguridad_Tipo FROM DotSeguridad WHERE DotSeguridad_Actividad LIKE @p0", "Baja: Pago 1001,%90604%"))
     End Sub
 
-    'Consultar pagos devuelve el renglón marcado; cerrada sin elegir, tras Cancelar no deja pago que borrar
+    'Consultar pagos devuelve el renglón marcado; cerrada sin elegir, tras Cancelar no deja pago que borrar;
+    'un segundo pago de la misma factura trae lo suyo
     <Fact>
     Public Sub Consulta_de_pagos_devuelve_el_marcado_y_cerrada_sin_eleccion_no_deja_que_borrar()
         Dim strNom As String = Factura("90609")
@@ -151,6 +152,21 @@ Public Class PruebaPagos
         Boton(frm, 10)
         Assert.Equal("", frm.txtPrv.Text)
         Assert.False(frm.tbaPrincipal.Buttons(4).Enabled)
+        'El segundo pago de la misma factura se carga con su propia fecha y monto
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_Iva15, DotDoc_VaTot, DotDoc_IvaTot, DotDoc_Erp) " &
+              "VALUES ('1906091001', '1', '90609', '1001', '20260322', 200, 32, 200, 32, 'DOT')")
+        Dim objCon As Object = Valor(modstrCnnBDDOT, "SELECT max(DotDoc_Con) FROM DotDoc WHERE DotDoc_Prv = '90609'")
+        AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              frmC.txtNombre.Text = strNom
+                                              Dim davPag As DataView = frmC.grdDot.DataSource
+                                              For intI As Integer = 0 To davPag.Count - 1
+                                                  If davPag(intI)("aCon").ToString.Trim = objCon.ToString Then frmC.grdDot.CurrentRowIndex = intI
+                                              Next
+                                              Boton(frmC, 4)
+                                          End Sub)
+        Boton(frm, 10)
+        Assert.Equal({"1001", "232.00"}, {frm.txtFac.Text, frm.txtTot.Text})
+        Assert.Equal(New Date(2026, 3, 22), frm.dtpFec.Value.Date)
     End Sub
 
     'Consultar proveedores (menú de la caja del proveedor) lo carga con los nombres de su cuenta en BDCnt;
