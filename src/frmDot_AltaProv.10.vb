@@ -133,7 +133,7 @@ Partial Public Class frmDot_AltaProv
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblMayory.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     ' This selects the direct children of a two-level code. "1234 5678" is 9
@@ -144,7 +144,7 @@ Partial Public Class frmDot_AltaProv
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblMayory.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
@@ -152,7 +152,7 @@ Partial Public Class frmDot_AltaProv
                     ' 5678 9012" gives "1234", "5678" and "9012".
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub1y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     ' This is the same check one level down: a 14-character prefix and
@@ -163,19 +163,19 @@ Partial Public Class frmDot_AltaProv
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblMayory.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub1y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4) & " " & Mid(strCtaContab, 11, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub2y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     bolExisteNivInf = False
@@ -183,25 +183,25 @@ Partial Public Class frmDot_AltaProv
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblMayory.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub1y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4) & " " & Mid(strCtaContab, 11, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub2y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     strCtaContabAnt = strCtaContab
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4) & " " & Mid(strCtaContab, 11, 4) & " " & Mid(strCtaContab, 16, 4)
                     Leer_CtaContab()
-                    strDescCompDlls = strDesc
+                    strDescCompEuro = strDesc
                     lblSub3y.Text = strDesc
                     strCtaContab = strCtaContabAnt
                     bolExisteNivInf = False

@@ -88,8 +88,8 @@ Public Class PruebaProveedores
         frm.chkEuros.Checked = True
         frm.txtcc1y.Text = "9901" : frm.txtcc2y.Text = "0003"
         Boton(frm, 10)
-        Assert.Equal("9901 0003", Prv("OpePrv_Ct3", "90002"))
-        Assert.Equal("PRV EUROS", Prv("OpePrv_Ct3Nom", "90002"))
+        'Sin cuenta en dólares, su cuenta y su nombre quedan vacíos
+        Assert.Equal("||9901 0003|PRV EUROS", String.Join("|", Prv("OpePrv_Ct2", "90002"), Prv("OpePrv_Ct2Nom", "90002"), Prv("OpePrv_Ct3", "90002"), Prv("OpePrv_Ct3Nom", "90002")))
         frm.txtPrv.Text = "90002"
         Assert.True(frm.chkEuros.Checked)
         Assert.Equal("0003", frm.txtcc2y.Text)
