@@ -216,6 +216,7 @@ Public Class frmDot_CatCtaDesMay
                 'exhibir grid
                 davCuenta = New DataView
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
+                davCuenta.AllowNew = False
                 grdCuenta.DataSource = davCuenta
                 If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)

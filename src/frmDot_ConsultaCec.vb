@@ -145,6 +145,7 @@ Public Class frmDot_ConsultaCec
             If Not dasCec Is Nothing Then
                 davCec = New DataView
                 davCec = dasCec.Tables("grdCec").DefaultView
+                davCec.AllowNew = False
                 grdCec.DataSource = davCec
                 If davCec.Count > 0 Then
                     grdCec.Select(0)

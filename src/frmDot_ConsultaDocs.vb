@@ -706,6 +706,7 @@ Partial Public Class frmDot_ConsultaDocs
             If Not dasDoc Is Nothing Then
                 davDoc = New DataView
                 davDoc = dasDoc.Tables("tabDoc").DefaultView
+                davDoc.AllowNew = False
                 grdDoc.DataSource = davDoc
             End If
         Catch ex As Exception

@@ -164,6 +164,7 @@ Public Class frmDot_ConsultaGrupos
             If Not dasGpo Is Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
+                davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
                 If davGpo.Count > 0 Then grdGpo.Select(0)
             End If

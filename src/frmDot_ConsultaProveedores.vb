@@ -537,6 +537,7 @@ Partial Public Class frmDot_ConsultaProveedores
                 ' The grid binds to the table's DefaultView. Sorting by clicking a column and
                 ' RowFilter both act on this same view, and printing also uses it.
                 davPrv = dasPrv.Tables("tblPrv").DefaultView
+                davPrv.AllowNew = False
                 'Exhibir en el datagrid
                 grdPrv.DataSource = davPrv
                 ' El grid reposiciona solo en el primer registro

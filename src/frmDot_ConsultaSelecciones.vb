@@ -179,6 +179,7 @@ Public Class frmDot_ConsultaSelecciones
             If Not dasSel Is Nothing Then
                 davSel = New DataView
                 davSel = dasSel.Tables("grdSel").DefaultView
+                davSel.AllowNew = False
                 grdSel.DataSource = davSel
                 If davSel.Count > 0 Then
                     grdSel.Select(0)

@@ -168,6 +168,7 @@ Public Class frmDot_ConsultarBcoSat
             If dasGpo IsNot Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
+                davGpo.AllowNew = False
                 Me.grdGpo.DataSource = Me.davGpo
                 If davGpo.Count > 0 Then
                     Me.grdGpo.CurrentRowIndex = 0

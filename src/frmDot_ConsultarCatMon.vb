@@ -197,6 +197,7 @@ Public Class frmDot_ConsultarCatMon
                 ' The catalog is read once; every later search and the printout filter this
                 ' in-memory view, not the database.
                 davConc = dasConc.Tables("grdConc").DefaultView
+                davConc.AllowNew = False
                 grdConc.DataSource = davConc
 
                 'Seleciona el row 0

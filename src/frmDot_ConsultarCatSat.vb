@@ -149,6 +149,7 @@ Public Class frmDot_ConsultarCatSat
             Else
                 davConc = New DataView
                 davConc = dasConc.Tables("grdConc").DefaultView
+                davConc.AllowNew = False
                 grdConc.DataSource = davConc
                 If davConc.Count > 0 Then
                     Me.grdConc.CurrentRowIndex = 0

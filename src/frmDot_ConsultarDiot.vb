@@ -683,6 +683,7 @@ Private Sub Exhibe_grid()
 		If Not dasDot Is Nothing Then
 			davDot = New DataView
 			davDot = dasDot.Tables("tabDot").DefaultView
+			davDot.AllowNew = False
                grdDot.DataSource = davDot
 			If davDot.Count > 0 Then
                    grdDot.Select(0)

@@ -531,6 +531,7 @@ Public Class frmDot_ConsultarDocs
             If Not dasDot Is Nothing Then
                 davDot = New DataView
                 davDot = dasDot.Tables("tabDot").DefaultView
+                davDot.AllowNew = False
                 grdDot.DataSource = davDot
                 If davDot.Count = 0 Then
                 Else

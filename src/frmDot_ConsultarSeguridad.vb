@@ -402,6 +402,7 @@ Public Class frmDot_ConsultarSeguridad
                 ' The grid binds to the table's DefaultView, so RowFilter changes show in the grid
                 ' directly.
                 davSeguridad = dasSeguridad.Tables("tblGrid").DefaultView
+                davSeguridad.AllowNew = False
                 grdSeguridad.DataSource = davSeguridad
                 If davSeguridad.Count > 0 Then grdSeguridad.Select(0)
             End If

@@ -145,6 +145,7 @@ Public Class frmDot_ConsultarZonas
             If Not dasGpo Is Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
+                davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
                 If davGpo.Count > 0 Then
                     grdGpo.Select(0)

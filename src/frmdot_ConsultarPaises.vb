@@ -144,6 +144,7 @@ Public Class frmDot_ConsultarPaises
             If dasCiudades IsNot Nothing Then
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
+                davCiudades.AllowNew = False
                 If davCiudades.Count > 0 Then grdCiudades.Select(0)
             End If
         Catch excError As Exception

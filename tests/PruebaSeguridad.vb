@@ -47,9 +47,10 @@ Public Class PruebaSeguridad
         frm.CmbTipo.SelectedIndex = 1
         frm.dtpFecha1.Value = New Date(2001, 1, 11)
         Assert.Equal({"2", "2"}, {dav.Count.ToString, frm.lblRegistros.Text})
-        'Un filtro sin renglones y de vuelta a todos: el primer renglón queda marcado
+        'Un filtro sin renglones (el foco en la rejilla vacía no falla) y de vuelta a todos: el primer renglón queda marcado
         frm.txtUsuario.Text = "7199"
         Assert.Equal(0, dav.Count)
+        frm.grdSeguridad.Focus()
         frm.txtUsuario.Text = ""
         Assert.True(dav.Count > 2)
         Assert.True(frm.grdSeguridad.IsSelected(0))
