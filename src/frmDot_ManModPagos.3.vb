@@ -227,10 +227,6 @@ Partial Public Class frmDot_ManModPagos
                     Else
                         ErrorProv.SetError(txtFac, "")
                         Call ActivarInactivar_controles(True)
-                        ' The document key is a one-character prefix, then the supplier, then the
-                        ' invoice. For supplier "00042" and invoice "1234" it is "1000421234".
-                        ' Proceso_Tot builds the same key with prefix "0".
-                        strClave = "1" & txtPrv.Text.Trim & txtFac.Text.Trim
                         strDoc = "SELECT * FROM DotDoc WHERE DotDoc_Con = " + PreparaStr(modIntCon)
                         Call Leer_Fac()
                         ' When the document exists, only the date stays editable. The rate frame,
