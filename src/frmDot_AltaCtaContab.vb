@@ -1420,6 +1420,10 @@ Public Class frmDot_AltaCtaContab
 
     'Exhibir los centros de costos existentes
     Private Sub Exhibe_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davCec.Count - 1
+            grdCen.UnSelect(intI)
+        Next
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
@@ -1435,6 +1439,7 @@ Public Class frmDot_AltaCtaContab
                 davCec = New DataView
                 davCec = dasCec.Tables("grdCen").DefaultView
                 grdCen.DataSource = davCec
+                grdCen.Enabled = davCec.Count > 0
 
                 If davCec.Count > 0 Then
                     grdCen.Select(0)

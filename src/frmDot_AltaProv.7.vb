@@ -30,6 +30,7 @@ Partial Public Class frmDot_AltaProv
 
                 'Establecemos las propiedades del grid
                 grdSel.DataSource = davSel    'Montamos el control
+                grdSel.Enabled = davSel.Count > 0
                 'Seleccionamos la primer línea (si hay; en Mono un grid vacío da CurrentRowIndex 0, no -1).
                 If davSel.Count > 0 Then grdSel.Select(0)
             End If
@@ -67,6 +68,7 @@ Partial Public Class frmDot_AltaProv
 
                 'Establecemos las propiedades del grid
                 grdSel.DataSource = davSel    'Montamos el control
+                grdSel.Enabled = davSel.Count > 0
                 'Seleccionamos la primer línea.
                 If davSel.Count > 0 Then grdSel.Select(0)
             End If

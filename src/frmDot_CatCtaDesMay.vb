@@ -122,9 +122,14 @@ Public Class frmDot_CatCtaDesMay
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI As Integer = 0 To davCuenta.Count - 1
+            grdCuenta.UnSelect(intI)
+        Next
         grdCuenta.DataSource = Nothing
         Ejecuta_Proceso()
         grdCuenta.DataSource = davCuenta
+        grdCuenta.Enabled = davCuenta.Count > 0
         If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If

@@ -95,9 +95,14 @@ Public Class frmDot_ConsultaCec
 
 #Region " --- Cosas del Grid --- "
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI As Integer = 0 To davCec.Count - 1
+            grdCec.UnSelect(intI)
+        Next
         grdCec.DataSource = Nothing
         Ejecuta_Proceso()
         grdCec.DataSource = davCec
+        grdCec.Enabled = davCec.Count > 0
         lblReg.Text = davCec.Count.ToString
         If davCec.Count > 0 Then
             grdCec.Select(0)

@@ -541,9 +541,14 @@ Partial Public Class frmDot_ConsultaDocs
     ''' there is one.
     ''' </summary>
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davDoc.Count - 1
+            grdDoc.UnSelect(intI)
+        Next
         grdDoc.DataSource = Nothing
         Ejecuta_Proceso()
         grdDoc.DataSource = davDoc
+        grdDoc.Enabled = davDoc.Count > 0
         Exhibe_Totales()
         If davDoc.Count > 0 Then
             grdDoc.CurrentRowIndex = 0

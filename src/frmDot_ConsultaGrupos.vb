@@ -110,9 +110,14 @@ Public Class frmDot_ConsultaGrupos
 #Region "Procesos"
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI As Integer = 0 To davGpo.Count - 1
+            grdGpo.UnSelect(intI)
+        Next
         grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
+        grdGpo.Enabled = davGpo.Count > 0
         If davGpo.Count > 0 Then grdGpo.Select(0)
     End Sub
 

@@ -418,11 +418,16 @@ Partial Public Class frmDot_ConsultaProveedores
     Private Sub Procesa_grid()
 
         ' Ejecuta el proceso de instrucciones dinámicas SQL
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davPrv.Count - 1
+            grdPrv.UnSelect(intI)
+        Next
         grdPrv.DataSource = Nothing
         Ejecuta_Proceso()
 
         'Exhibe el grid
         grdPrv.DataSource = davPrv
+        grdPrv.Enabled = davPrv.Count > 0
 
         ' Si hay registros, posiciona el indice del grid en el primer registro
         If davPrv.Count = 0 Then             ' No hay registros

@@ -119,9 +119,14 @@ Public Class frmDot_ConsultaSelecciones
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI As Integer = 0 To davSel.Count - 1
+            grdSel.UnSelect(intI)
+        Next
         grdSel.DataSource = Nothing
         Call Ejecuta_Proceso()
         grdSel.DataSource = davSel
+        grdSel.Enabled = davSel.Count > 0
         If davSel.Count > 0 Then
             grdSel.Select(0)
         End If

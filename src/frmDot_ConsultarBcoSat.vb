@@ -104,9 +104,14 @@ Public Class frmDot_ConsultarBcoSat
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davGpo.Count - 1
+            Me.grdGpo.UnSelect(intI)
+        Next
         Me.grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         Me.grdGpo.DataSource = Me.davGpo
+        Me.grdGpo.Enabled = davGpo.Count > 0
         If davGpo.Count > 0 Then
             Me.grdGpo.CurrentRowIndex = 0
             Me.grdGpo.Select(0)

@@ -108,11 +108,11 @@ Public Class frmDot_ConsultarCatMon
     ''' </summary>
     Private Sub grdConc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdConc.Click, grdConc.CurrentCellChanged
         'Selecciona el row del grid
-        If grdConc.CurrentRowIndex <> -1 Then grdConc.Select(grdConc.CurrentRowIndex)
+        If davConc.Count > 0 Then grdConc.Select(grdConc.CurrentRowIndex)
     End Sub
 
     Private Sub grdConc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdConc.DoubleClick
-        If grdConc.CurrentRowIndex <> -1 Then
+        If davConc.Count > 0 Then
             'Envia la clave del registro
             Asigna_campos()
 
@@ -123,11 +123,16 @@ Public Class frmDot_ConsultarCatMon
 
     Private Sub Procesa_grid()
         'Ejecuta el filtro
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davConc.Count - 1
+            grdConc.UnSelect(intI)
+        Next
         grdConc.DataSource = Nothing
         Ejecuta_Filtro()
 
         'Exhibe el grid
         grdConc.DataSource = davConc
+        grdConc.Enabled = davConc.Count > 0
 
         'Exhibe el numero de registros
         lblReg.Text = davConc.Count.ToString

@@ -81,22 +81,27 @@ Public Class frmDot_ConsultarCatSat
     ''' Also runs on CurrentCellChanged, so moving with the keyboard highlights the whole row too.
     ''' </summary>
     Private Sub grdConc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdConc.CurrentCellChanged, grdConc.Click
-        If grdConc.CurrentRowIndex <> -1 Then
+        If davConc.Count > 0 Then
             grdConc.Select(grdConc.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdConc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdConc.DoubleClick
-        If grdConc.CurrentRowIndex <> -1 Then
+        If davConc.Count > 0 Then
             Call Asigna_campos()
             Me.Close()
         End If
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davConc.Count - 1
+            Me.grdConc.UnSelect(intI)
+        Next
         Me.grdConc.DataSource = Nothing
         Call Ejecuta_Filtro()
         Me.grdConc.DataSource = davConc
+        Me.grdConc.Enabled = davConc.Count > 0
         Me.lblReg.Text = davConc.Count.ToString
         If davConc.Count > 0 Then
             Me.grdConc.Select(0)

@@ -617,9 +617,14 @@ Private Sub Leer_Prv()
 End Sub
 
 Private Sub Procesa_grid()
+	' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+	For intI = 0 To davDot.Count - 1
+		grdDot.UnSelect(intI)
+	Next
 	grdDot.DataSource = Nothing
 	Ejecuta_Proceso()
 	grdDot.DataSource = davDot
+	grdDot.Enabled = davDot.Count > 0
 	' The first row is selected only when the view has rows.
 	If davDot.Count > 0 Then
            grdDot.Select(0)
@@ -831,6 +836,10 @@ Private Function PreparaStr(ByVal strValor As String) As String
 
    Private Sub cmbMes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
        If Not bLoad Then
+           ' The month's new view replaces this one, so its rows are unselected first (see Procesa_grid).
+           For intI = 0 To davDot.Count - 1
+               grdDot.UnSelect(intI)
+           Next
            Exhibe_grid()
            Calcular_Diot()
            Procesa_grid()

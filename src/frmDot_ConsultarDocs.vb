@@ -420,9 +420,14 @@ Public Class frmDot_ConsultarDocs
     ''' </summary>
     Private Sub Procesa_grid()
 
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davDot.Count - 1
+            grdDot.UnSelect(intI)
+        Next
         grdDot.DataSource = Nothing
         Ejecuta_Proceso()
         grdDot.DataSource = davDot
+        grdDot.Enabled = davDot.Count > 0
         lblNumReg.Text = davDot.Count.ToString
         decSal = 0
         If davDot.Count > 0 Then
@@ -693,6 +698,10 @@ Public Class frmDot_ConsultarDocs
     Private Sub cmbMes_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
         If bLoad = True Then
         Else
+            ' The month's new view replaces this one, so its rows are unselected first (see Procesa_grid).
+            For intI = 0 To davDot.Count - 1
+                grdDot.UnSelect(intI)
+            Next
             Exhibe_grid()
             Calcular_Pagos()
             Procesa_grid()

@@ -175,9 +175,14 @@ Public Class frmDot_ConsultarSeguridad
 
     Private Sub Procesa_grid()
 
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI = 0 To davSeguridad.Count - 1
+            grdSeguridad.UnSelect(intI)
+        Next
         grdSeguridad.DataSource = Nothing
         Ejecuta_Proceso()
         grdSeguridad.DataSource = davSeguridad
+        grdSeguridad.Enabled = davSeguridad.Count > 0
         ' Only a non-empty result gets its first row highlighted.
         If davSeguridad.Count > 0 Then grdSeguridad.Select(0)
 

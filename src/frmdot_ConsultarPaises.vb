@@ -90,9 +90,14 @@ Public Class frmDot_ConsultarPaises
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
+        For intI As Integer = 0 To davCiudades.Count - 1
+            grdCiudades.UnSelect(intI)
+        Next
         grdCiudades.DataSource = Nothing
         Ejecuta_Proceso()
         grdCiudades.DataSource = davCiudades
+        grdCiudades.Enabled = davCiudades.Count > 0
         ' Highlights the first match after each refilter and skips an empty result.
         If davCiudades.Count > 0 Then grdCiudades.Select(0)
     End Sub

@@ -85,6 +85,19 @@ Public Module Comun
         Next
     End Sub
 
+    'Clic del ratón en la celda del renglón (o, sin renglón, en medio de la rejilla), como lo entrega el sistema
+    Public Sub Clic(ByVal grd As DataGrid, Optional ByVal intRen As Integer = -1)
+        Dim pnt As Drawing.Point = If(intRen < 0, New Drawing.Point(grd.Width \ 2, grd.Height \ 2), grd.GetCellBounds(intRen, 0).Location + New Drawing.Size(2, 2))
+        Mensaje(grd, &H201, New IntPtr(1), New IntPtr(pnt.Y << 16 Or pnt.X))
+        Mensaje(grd, &H202, IntPtr.Zero, New IntPtr(pnt.Y << 16 Or pnt.X))
+    End Sub
+
+    'Oprime una tecla donde está el foco del formulario, como la entrega el ciclo de mensajes (WM_KEYDOWN)
+    Public Sub Oprime(ByVal frm As Form, ByVal keyTecla As Keys)
+        Dim msg As Message = Message.Create(frm.ActiveControl.Handle, &H100, New IntPtr(keyTecla), IntPtr.Zero)
+        If Not frm.ActiveControl.PreProcessMessage(msg) Then Mensaje(frm.ActiveControl, &H100, New IntPtr(keyTecla), IntPtr.Zero)
+    End Sub
+
     Private Sub Mensaje(ByVal ctl As Control, ByVal intMsg As Integer, ByVal ptrW As IntPtr, ByVal ptrL As IntPtr)
         GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {Message.Create(ctl.Handle, intMsg, ptrW, ptrL)})
     End Sub

@@ -125,10 +125,21 @@ Public Class PruebaCatalogos
     Public Sub Cuenta_alta_con_centros_de_costo_y_bajas_rechazadas()
         Prepara()
         Cuentas("5", "55")
-        Valor(modstrcnnBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta LIKE '55%'; DELETE FROM CntCec WHERE CntCec_Clave IN ('002', '012')")
-        Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('002', 'Ventas'), ('012', 'Planta')")
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta LIKE '55%'; DELETE FROM CntCec WHERE CntCec_Clave IN ('002', '003', '012')")
+        Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('002', 'Ventas'), ('003', 'Compras'), ('012', 'Planta')")
         Dim frm As New frmDot_AltaCtaContab
         frm.Show()
+        'Con el 003 marcado se borra en el alta de centros de costo: el clic en el que queda no falla
+        Clic(frm.grdCen, 1)
+        AlAbrir(Of frmDot_AltaCenCosto)(Sub(f)
+                                            f.txtCve.Text = "003"
+                                            Boton(f, 12)
+                                            f.Close()
+                                        End Sub)
+        Boton(frm, 17)
+        Assert.Equal(1, CType(frm.grdCen.DataSource, DataView).Count)
+        Clic(frm.grdCen, 0)
+        Mensajes.Clear() 'La confirmación del borrado
         frm.txtCc1.Text = "5501"
         Tecla(frm, "txtCc2_KeyDown", Keys.Enter)
         'Centros de costo: el 2 en las casillas de la cuenta y el 12 en la asignación
@@ -140,6 +151,10 @@ Public Class PruebaCatalogos
         Boton(frm, 19)
         'El código SAT se elige en su consulta, desde el menú del clic derecho
         AlAbrir(Of frmDot_ConsultarCatSat)(Sub(f)
+                                               'Un clic en la rejilla vacía no falla
+                                               f.txtNombre.Text = "ZZZ"
+                                               Clic(f.grdConc)
+                                               f.txtNombre.Text = ""
                                                Dim davSat As DataView = f.grdConc.DataSource
                                                For intI As Integer = 0 To davSat.Count - 1
                                                    If davSat(intI)("aCve").ToString = "102.01" Then f.grdConc.CurrentRowIndex = intI

@@ -202,7 +202,7 @@ Public Class PruebaCompras
         Proveedor("80008", "85")
         Proveedor("80009", "85", "05", "US", "ESTADOUNIDENSE")
         Proveedor("80011", "85")
-        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800115012', '1', '80011', '5012', '20260312', 300)")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800115012', '1', '80011', '5012', '20260312', 300), ('1800115013', '1', '80011', '5013', '20260512', 100)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
@@ -219,6 +219,11 @@ Public Class PruebaCompras
         frm.Show()
         frm.cmbMes.SelectedIndex = 2
         Assert.Equal(2, CType(frm.grdDot.DataSource, DataView).Table.Select("aPrv IN ('80008', '80009')").Length)
+        'Con el último renglón marcado, mayo (un renglón) y el clic en él no fallan
+        Clic(frm.grdDot, CType(frm.grdDot.DataSource, DataView).Count - 1)
+        frm.cmbMes.SelectedIndex = 4
+        Clic(frm.grdDot, 0)
+        frm.cmbMes.SelectedIndex = 2
         frm.txtArch.Text = "DiotPrueba"
         Boton(frm, 12)
         Dim strLineas() As String = File.ReadAllLines(Path.Combine(Mid(strDir, 1, 2), "Diot", "DiotPrueba.txt"))

@@ -135,6 +135,9 @@ Public Class PruebaProveedores
         Assert.True(frm.CheckBox3.Checked)
         Boton(frm, 10)
         Assert.Equal("001000000001", Left(Prv("OpePrv_Sel", "90003"), 12))
+        'Tras grabar, la rejilla de selecciones queda vacía: el foco y una tecla en ella no fallan
+        frm.grdSel.Focus()
+        Oprime(frm, Keys.Home)
         frm.txtPrv.Text = "90003"
         Assert.True(frm.CheckBox3.Checked And frm.CheckBox3.Enabled And Not frm.CheckBox4.Checked)
         Assert.Equal(10, CType(frm.grdSel.DataSource, DataView).Count)

@@ -42,15 +42,21 @@ Public Class PruebaSeguridad
         frm.txtUsuario.Text = "7101"
         Dim dav As DataView = frm.grdSeguridad.DataSource
         Assert.Equal({"4", "3", "1", "0", "4"}, {dav.Count.ToString, frm.lblEntradas.Text, frm.lblSalidas.Text, frm.lblAltas.Text, frm.lblRegistros.Text})
+        'El último renglón marcado sale con el filtro: el clic y la flecha sobre el que queda no fallan
+        Clic(frm.grdSeguridad, 3)
         frm.CmbTipo.SelectedIndex = 2
         Assert.Equal({"1", "", "1", "1"}, {dav.Count.ToString, frm.lblEntradas.Text, frm.lblSalidas.Text, frm.lblRegistros.Text})
+        Clic(frm.grdSeguridad, 0)
+        Oprime(frm, Keys.Down)
         frm.CmbTipo.SelectedIndex = 1
         frm.dtpFecha1.Value = New Date(2001, 1, 11)
         Assert.Equal({"2", "2"}, {dav.Count.ToString, frm.lblRegistros.Text})
-        'Un filtro sin renglones (el foco en la rejilla vacía no falla) y de vuelta a todos: el primer renglón queda marcado
+        'Un filtro sin renglones (el foco y una tecla en la rejilla vacía no fallan) y de vuelta a todos: el primer renglón queda marcado
+        frm.txtUsuario.Focus()
         frm.txtUsuario.Text = "7199"
         Assert.Equal(0, dav.Count)
         frm.grdSeguridad.Focus()
+        Oprime(frm, Keys.Home)
         frm.txtUsuario.Text = ""
         Assert.True(dav.Count > 2)
         Assert.True(frm.grdSeguridad.IsSelected(0))
@@ -190,8 +196,14 @@ Public Class PruebaSeguridad
         Dim cyr As ReportDocument = Reporte(Sub() Boton(frm, 6))
         Assert.IsType(Of cyrCec)(cyr)
         Assert.Equal(2, cyr.Datos.Rows.Count)
+        'El renglón marcado sale con el filtro: el clic sobre el que queda no falla, y de vuelta se elige el marcado
+        Clic(frm.grdCec, 1)
+        frm.txtNombre.Text = "PRUEBA SEG U"
+        Clic(frm.grdCec, 0)
+        frm.txtNombre.Text = "PRUEBA SEG"
+        Clic(frm.grdCec, 1)
         Boton(frm, 4)
-        Assert.Equal("071", modClaveCec)
+        Assert.Equal("072", modClaveCec)
         Assert.False(frm.Visible)
     End Sub
 
