@@ -417,11 +417,11 @@ Partial Public Class frmDot_ConsultaProveedores
     ''' </summary>
     Private Sub Procesa_grid()
 
-        ' Ejecuta el proceso de instrucciones dinámicas SQL
         ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
         For intI = 0 To davPrv.Count - 1
             grdPrv.UnSelect(intI)
         Next
+        ' Ejecuta el proceso de instrucciones dinámicas SQL
         grdPrv.DataSource = Nothing
         Ejecuta_Proceso()
 
