@@ -223,6 +223,7 @@ Public Class frmDot_CatCtaDesMay
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 davCuenta.AllowNew = False
                 grdCuenta.DataSource = davCuenta
+                grdCuenta.Enabled = davCuenta.Count > 0
                 If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If

@@ -122,11 +122,11 @@ Public Class frmDot_ConsultarCatMon
     End Sub
 
     Private Sub Procesa_grid()
-        'Ejecuta el filtro
         ' Unselects the rows while they exist: the grid keeps their numbers when its view shrinks.
         For intI = 0 To davConc.Count - 1
             grdConc.UnSelect(intI)
         Next
+        'Ejecuta el filtro
         grdConc.DataSource = Nothing
         Ejecuta_Filtro()
 

@@ -87,6 +87,7 @@ Public Module Comun
 
     'Clic del ratón en la celda del renglón (o, sin renglón, en medio de la rejilla), como lo entrega el sistema
     Public Sub Clic(ByVal grd As DataGrid, Optional ByVal intRen As Integer = -1)
+        If Not grd.Enabled Then Return 'El sistema no entrega el clic a una rejilla inhabilitada
         Dim pnt As Drawing.Point = If(intRen < 0, New Drawing.Point(grd.Width \ 2, grd.Height \ 2), grd.GetCellBounds(intRen, 0).Location + New Drawing.Size(2, 2))
         Mensaje(grd, &H201, New IntPtr(1), New IntPtr(pnt.Y << 16 Or pnt.X))
         Mensaje(grd, &H202, IntPtr.Zero, New IntPtr(pnt.Y << 16 Or pnt.X))

@@ -111,6 +111,13 @@ Public Class PruebaProveedores
         Boton(frm, 10)
         Assert.Contains("No existe la cuenta de mayor 9903", Mensajes)
         Assert.Equal("9901 0001", Prv("OpePrv_Cta", "90002"))
+        'Al abrir la consulta, el clic en un renglón que no es el primero lo elige
+        AlAbrir(Of frmDot_CatCtaDesMay)(Sub(f)
+                                            Clic(f.grdCuenta, Enumerable.Range(0, 99).First(Function(intR) f.grdCuenta(intR, 0).ToString = "9901 0002"))
+                                            Boton(f, 4)
+                                        End Sub)
+        frm.mniConCatCta.PerformClick()
+        Assert.Equal("9901|0002", frm.txtCc1.Text & "|" & frm.txtCc2.Text)
         'La consulta del catálogo llena la cuenta de último nivel
         AlAbrir(Of frmDot_CatCtaDesMay)(Sub(f)
                                             f.txtCta.Text = "9902 0001 0001"
