@@ -113,7 +113,7 @@ Public Class PruebaProveedores
         Assert.Equal("9901 0001", Prv("OpePrv_Cta", "90002"))
         'Al abrir la consulta, el clic en un renglón que no es el primero lo elige
         AlAbrir(Of frmDot_CatCtaDesMay)(Sub(f)
-                                            Clic(f.grdCuenta, Enumerable.Range(0, 99).First(Function(intR) f.grdCuenta(intR, 0).ToString = "9901 0002"))
+                                            Clic(f.grdCuenta, Enumerable.Range(0, CType(f.grdCuenta.DataSource, DataView).Count).First(Function(intR) f.grdCuenta(intR, 0).ToString = "9901 0002"))
                                             Boton(f, 4)
                                         End Sub)
         frm.mniConCatCta.PerformClick()
