@@ -152,6 +152,7 @@ Public Class frmDot_ConsultaCec
                 davCec = dasCec.Tables("grdCec").DefaultView
                 davCec.AllowNew = False
                 grdCec.DataSource = davCec
+                grdCec.Enabled = davCec.Count > 0
                 If davCec.Count > 0 Then
                     grdCec.Select(0)
                 End If

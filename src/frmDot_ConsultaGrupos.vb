@@ -171,6 +171,7 @@ Public Class frmDot_ConsultaGrupos
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
+                grdGpo.Enabled = davGpo.Count > 0
                 If davGpo.Count > 0 Then grdGpo.Select(0)
             End If
 

@@ -186,6 +186,7 @@ Public Class frmDot_ConsultaSelecciones
                 davSel = dasSel.Tables("grdSel").DefaultView
                 davSel.AllowNew = False
                 grdSel.DataSource = davSel
+                grdSel.Enabled = davSel.Count > 0
                 If davSel.Count > 0 Then
                     grdSel.Select(0)
                 End If

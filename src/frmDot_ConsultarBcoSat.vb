@@ -175,6 +175,7 @@ Public Class frmDot_ConsultarBcoSat
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 davGpo.AllowNew = False
                 Me.grdGpo.DataSource = Me.davGpo
+                Me.grdGpo.Enabled = davGpo.Count > 0
                 If davGpo.Count > 0 Then
                     Me.grdGpo.CurrentRowIndex = 0
                     Me.grdGpo.Select(0)

@@ -204,6 +204,7 @@ Public Class frmDot_ConsultarCatMon
                 davConc = dasConc.Tables("grdConc").DefaultView
                 davConc.AllowNew = False
                 grdConc.DataSource = davConc
+                grdConc.Enabled = davConc.Count > 0
 
                 'Seleciona el row 0
                 If davConc.Count > 0 Then

@@ -156,6 +156,7 @@ Public Class frmDot_ConsultarCatSat
                 davConc = dasConc.Tables("grdConc").DefaultView
                 davConc.AllowNew = False
                 grdConc.DataSource = davConc
+                Me.grdConc.Enabled = davConc.Count > 0
                 If davConc.Count > 0 Then
                     Me.grdConc.CurrentRowIndex = 0
                     Me.grdConc.Select(0)

@@ -152,6 +152,7 @@ Public Class frmDot_ConsultarZonas
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
+                grdGpo.Enabled = davGpo.Count > 0
                 If davGpo.Count > 0 Then
                     grdGpo.Select(0)
                 End If

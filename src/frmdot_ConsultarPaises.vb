@@ -150,6 +150,7 @@ Public Class frmDot_ConsultarPaises
                 grdCiudades.DataSource = dasCiudades.Tables("tblCiu")
                 davCiudades = dasCiudades.Tables("tblCiu").DefaultView
                 davCiudades.AllowNew = False
+                grdCiudades.Enabled = davCiudades.Count > 0
                 If davCiudades.Count > 0 Then grdCiudades.Select(0)
             End If
         Catch excError As Exception

@@ -207,6 +207,31 @@ Public Class PruebaSeguridad
         Assert.False(frm.Visible)
     End Sub
 
+    <Fact>
+    Public Sub Centros_de_costo_sin_renglones_no_fallan_con_teclas()
+        Prepara()
+        Dim datCec As New DataTable
+        Using dap As New SqlDataAdapter("SELECT * FROM CntCec", modstrcnnBDCnt)
+            dap.Fill(datCec)
+        End Using
+        Valor(modstrcnnBDCnt, "DELETE FROM CntCec")
+        Try
+            'Abre sobre el catálogo vacío: el clic, Inicio y Fin en la rejilla no fallan
+            Dim frm As New frmDot_ConsultaCec
+            frm.Show()
+            Clic(frm.grdCec)
+            frm.grdCec.Focus()
+            Oprime(frm, Keys.Home)
+            Oprime(frm, Keys.End)
+            Assert.Equal("0", frm.lblReg.Text)
+            frm.Close()
+        Finally
+            For Each dtr As DataRow In datCec.Rows
+                Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES (@p0, @p1)", dtr(0), dtr(1))
+            Next
+        End Try
+    End Sub
+
     'Documentos por pagar del proveedor P7101: F-1 por 1,000 con un pago de 300 y F-2 por 500
     Private Function Documentos(ByVal decImp As Decimal) As frmDot_ConsultaDocs
         Prepara()
