@@ -102,7 +102,7 @@ Public Class frmDot_AltaCiudades
         '---------------------------------------------------------------- 
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
             Proceso_claveCiudad()
-            txtClaveCiudad.Enabled = False
+            If txtClaveCiudad.Text <> "" Then txtClaveCiudad.Enabled = False
         End If
     End Sub
     Private Sub cstrNombreCiudad_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cstrNombreCiudad.KeyUp
@@ -314,7 +314,7 @@ Public Class frmDot_AltaCiudades
             cmdDatos.Parameters.AddRange(lstParametros.ToArray)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             ' Clearing the list here lets the next statement number its parameters from @p0 again.
             ' Leftover entries would shift the names away from the ones in the SQL text.
