@@ -160,7 +160,7 @@ Public Class frmDot_AltaCtaContab
                 Try
                     Proceso_grabar()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 10
                 Try
@@ -729,11 +729,12 @@ Public Class frmDot_AltaCtaContab
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
 
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
@@ -928,7 +929,7 @@ Public Class frmDot_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -962,7 +963,7 @@ Public Class frmDot_AltaCtaContab
         Finally
             cmdMon.Dispose()
             dapMon.Dispose()
-            darMon.Close()
+            If darMon IsNot Nothing Then darMon.Close()
             cnnBDCntMon.Close()
             cnnBDCntMon.Dispose()
         End Try
@@ -989,7 +990,7 @@ Public Class frmDot_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1058,7 +1059,7 @@ Public Class frmDot_AltaCtaContab
                 modClaveCnt = strCtaContab
                 strTipo = "M"
                 strActividad = "Modificación: Cuenta contable, " & strCtaContab & ", " & txtDesc.Text
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
 
                 Beep()
             Else
@@ -1093,7 +1094,7 @@ Public Class frmDot_AltaCtaContab
 
                 strTipo = "A"
                 strActividad = "Alta: Cuenta contable, " & strCtaContab & ", " & txtDesc.Text
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
 
                 Beep()
             End If
@@ -1166,7 +1167,7 @@ Public Class frmDot_AltaCtaContab
 
                 strTipo = "B"
                 strActividad = "Baja: Cuenta contable, " & strCtaContab & ", " & txtDesc.Text
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
 
                 Beep()
             Catch ex As Exception
@@ -1196,7 +1197,7 @@ Public Class frmDot_AltaCtaContab
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
@@ -1214,6 +1215,7 @@ Public Class frmDot_AltaCtaContab
     'Leer el nombre de la cuenta
     Private Sub Leer_NomCta()
         bolExisteCta = False
+        strCtaM123 = Nothing
 
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
@@ -1258,6 +1260,7 @@ Public Class frmDot_AltaCtaContab
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
@@ -1265,6 +1268,7 @@ Public Class frmDot_AltaCtaContab
 
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -1346,7 +1350,7 @@ Public Class frmDot_AltaCtaContab
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDCec.Close()
             cnnBDCec.Dispose()
         End Try
