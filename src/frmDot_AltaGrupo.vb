@@ -263,7 +263,7 @@ Public Class frmDot_AltaGrupo
             '   Cierre de la base de datos
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -378,7 +378,7 @@ Public Class frmDot_AltaGrupo
             '   Cierre de la base de datos
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -393,9 +393,9 @@ Public Class frmDot_AltaGrupo
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch excError As Exception
-            ' The error is shown and not rethrown, so callers go on to Registra_seguridad and Beep
-            ' even when the statement failed.
-            MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' The error is passed to the caller, which shows it and skips Registra_seguridad and
+            ' Beep when the statement failed.
+            Throw
         Finally
             'Se cierran las conexiones
             cmdDatos.Dispose()
