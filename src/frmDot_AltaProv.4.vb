@@ -69,7 +69,7 @@ Partial Public Class frmDot_AltaProv
                 Try
                     Proceso_grabar()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 12
@@ -92,7 +92,7 @@ Partial Public Class frmDot_AltaProv
                         ' the next entry.
                         Proceso_cancelar()
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
                 End If
 
@@ -143,11 +143,12 @@ Partial Public Class frmDot_AltaProv
                 bolExistePrv = True
             End If
         Catch ex As Exception
+            bolExistePrv = True
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdMov.Dispose()
+            If cmdMov IsNot Nothing Then cmdMov.Dispose()
             dapMov.Dispose()
-            darMov.Close()
+            If darMov IsNot Nothing Then darMov.Close()
             cnnBDOpeMov.Close()
             cnnBDOpeMov.Dispose()
         End Try
@@ -252,10 +253,11 @@ Partial Public Class frmDot_AltaProv
 
     Private Sub grdSel_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSel.DoubleClick
         If davSel.Count > 0 Then
-            ' The aCve of the clicked row is used directly as an index into ctrlSel. The check
-            ' against intMax keeps the index inside the array. A non-numeric aCve gives Val 0.
+            ' The aCve of the clicked row is used directly as an index into ctrlSel. The checks
+            ' against 1 and intMax keep the index on the boxes 1 to intMax. A non-numeric aCve
+            ' gives Val 0.
             strSel = davSel.Item(grdSel.CurrentRowIndex).Item("aCve").ToString.Trim
-            If Val(strSel) <= intMax Then
+            If Val(strSel) >= 1 AndAlso Val(strSel) <= intMax Then
                 ' A double click toggles the check box, so a second double click undoes the first.
                 If ctrlSel(CInt(strSel)).Checked Then
 
@@ -593,7 +595,7 @@ Partial Public Class frmDot_AltaProv
         Finally
             cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
 
         End Try
     End Sub
@@ -629,7 +631,7 @@ Partial Public Class frmDot_AltaProv
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
 
