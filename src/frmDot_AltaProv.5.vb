@@ -223,9 +223,9 @@ Partial Public Class frmDot_AltaProv
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdZon.Dispose()
+            If cmdZon IsNot Nothing Then cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
