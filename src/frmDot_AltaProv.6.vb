@@ -344,9 +344,9 @@ Partial Public Class frmDot_AltaProv
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdProveedores.Dispose()
+            If cmdProveedores IsNot Nothing Then cmdProveedores.Dispose()
             dapProveedores.Dispose()
-            darProveedores.Close()
+            If darProveedores IsNot Nothing Then darProveedores.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -363,8 +363,7 @@ Partial Public Class frmDot_AltaProv
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, _
-            "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -524,10 +523,11 @@ Partial Public Class frmDot_AltaProv
     Private Sub Leer_Ciudad()
         Try
             lblCiu.Text = ""
+            strEdo = ""
             cnnBDOpeCiudades.ConnectionString = modstrCnnBDOpe
             cnnBDOpeCiudades.Open()
             ' Clears lblCiu first so a key that matches no row leaves the label empty. strEdo is
-            ' assigned only when a row exists.
+            ' cleared likewise and read only when a row exists.
             strCiudades = "SELECT * FROM OpeCiu WHERE OpeCiu_Cve = @Cve"
             cmdCiudades = New SqlCommand(strCiudades, cnnBDOpeCiudades)
             cmdCiudades.Parameters.AddWithValue("@Cve", ValorParametroSql(txtCiu.Text))
@@ -549,7 +549,7 @@ Partial Public Class frmDot_AltaProv
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiudades.Close()
             cnnBDOpeCiudades.Dispose()
         End Try
@@ -580,9 +580,9 @@ Partial Public Class frmDot_AltaProv
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPais.Dispose()
+            If cmdPais IsNot Nothing Then cmdPais.Dispose()
             dapPais.Dispose()
-            darPais.Close()
+            If darPais IsNot Nothing Then darPais.Close()
             cnnBDDotPais.Close()
             cnnBDDotPais.Dispose()
         End Try
