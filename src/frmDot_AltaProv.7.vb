@@ -104,7 +104,7 @@ Partial Public Class frmDot_AltaProv
                     strSel = darSel.GetString(0)
                     ' ctrlSel is filled for positions 1 to 10 in Asignar_Sel, so keys above intMax
                     ' are skipped instead of indexing past the array.
-                    If Val(strSel) <= intMax Then 'Para que no se salga del arreglo
+                    If Val(strSel) >= 1 AndAlso Val(strSel) <= intMax Then 'Para que no se salga del arreglo
                         ctrlSel(strSel).Enabled = True
                     End If
                 Loop
@@ -114,7 +114,7 @@ Partial Public Class frmDot_AltaProv
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -170,7 +170,7 @@ Partial Public Class frmDot_AltaProv
         Finally
             cmdIvas.Dispose()
             dapIvas.Dispose()
-            darIvas.Close()
+            If darIvas IsNot Nothing Then darIvas.Close()
             cnnBDOpeIvas.Close()
             cnnBDOpeIvas.Dispose()
         End Try
