@@ -316,6 +316,7 @@ Partial Public Class frmDot_AltaProv
     ''' closed and disposed in Finally on every path.
     ''' </summary>
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
@@ -353,7 +354,10 @@ Partial Public Class frmDot_AltaProv
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose() : dapCuenta.Dispose() : darCuenta.Close() : cnnBDCnt.Close() : cnnBDCnt.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
+            If dapCuenta IsNot Nothing Then dapCuenta.Dispose()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
+            cnnBDCnt.Close() : cnnBDCnt.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -575,9 +579,12 @@ Partial Public Class frmDot_AltaProv
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose() : dapNivInf.Dispose() : darNivInf.Close() : cnnBDCnt2.Close() : cnnBDCnt2.Dispose()
+            cmdNivInf.Dispose() : dapNivInf.Dispose()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
+            cnnBDCnt2.Close() : cnnBDCnt2.Dispose()
         End Try
 
     End Sub
