@@ -98,7 +98,7 @@ Partial Public Class frmDot_AltaProv
     End Sub
 
     Private Function ValidaCtaContab() As Boolean
-        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text).Trim
+        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text).Trim
         ' Trimming drops the trailing separators left by empty boxes, so the length tells how many
         ' levels were typed. A length of 4 is the major account alone, and 9, 14 or 19 add one to
         ' three sublevels. Each level's name label is refreshed down to the deepest one.
@@ -146,7 +146,7 @@ Partial Public Class frmDot_AltaProv
     End Function
 
     Private Function ValidaCtaContabX() As Boolean
-        strCtaContab = (txtCc1x.Text & " " & txtcc2x.Text & " " & txtcc3x.Text).Trim
+        strCtaContab = (txtCc1x.Text & " " & txtcc2x.Text & " " & txtcc3x.Text & " " & txtcc4x.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayorx()
@@ -186,7 +186,7 @@ Partial Public Class frmDot_AltaProv
     End Function
 
     Private Function ValidaCtaContabY() As Boolean
-        strCtaContab = (txtcc1y.Text & " " & txtcc2y.Text & " " & txtcc3y.Text).Trim
+        strCtaContab = (txtcc1y.Text & " " & txtcc2y.Text & " " & txtcc3y.Text & " " & txtcc4y.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayory()
@@ -470,7 +470,9 @@ Partial Public Class frmDot_AltaProv
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdBanSat.Dispose() : dapBanSat.Dispose() : darBanSat.Close()
+            If cmdBanSat IsNot Nothing Then cmdBanSat.Dispose()
+            dapBanSat.Dispose()
+            If darBanSat IsNot Nothing Then darBanSat.Close()
             cnnBDOpeSat.Close() : cnnBDOpeSat.Dispose()
         End Try
     End Sub
