@@ -116,6 +116,7 @@ Public Class frmDot_AltaZona
                 Try
                     Proceso_grabar()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 10 'Cancelar
@@ -620,7 +621,7 @@ Public Class frmDot_AltaZona
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -661,8 +662,8 @@ Public Class frmDot_AltaZona
                 strZon = "UPDATE OpeZon SET OpeZon_Des = " & PreparaStr(txtDesc.Text) & " ,OpeZon_Cta = " & PreparaStr(strCtaContab) & " ,OpeZon_Nom = " & PreparaStr(strDescX) & " WHERE OpeZon_Cve = " & PreparaStr(txtCve.Text)
                 dapZon.UpdateCommand = New SqlClient.SqlCommand(strZon, cnnBDOpe)
                 strDatos = strZon
-                ' Actualiza_datos shows its own exceptions without rethrowing them, so the
-                ' security record and the beep follow even when the statement did not run.
+                ' Actualiza_datos passes its exceptions on, so the security record and the beep
+                ' follow only when the statement ran.
                 Actualiza_datos()
                 ' The type letter is the first letter of the activity text: M for Modificación, A
                 ' for Alta, B for Baja.
@@ -769,7 +770,7 @@ Public Class frmDot_AltaZona
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -777,7 +778,7 @@ Public Class frmDot_AltaZona
     End Sub
 
     ''' <summary>
-    ''' Executes strDatos on the operations database. Errors are shown and not rethrown.
+    ''' Executes strDatos on the operations database. Errors are rethrown to the caller.
     ''' </summary>
     Private Sub Actualiza_datos()
 
@@ -787,7 +788,7 @@ Public Class frmDot_AltaZona
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -876,7 +877,7 @@ Public Class frmDot_AltaZona
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -989,8 +990,7 @@ Public Class frmDot_AltaZona
     End Sub
     ''' <summary>
     ''' Stores the first column of the first row in strCtaM123; with no row ExecuteScalar returns
-    ''' Nothing. If the call fails, the message is shown and strCtaM123 keeps the value from the
-    ''' earlier lookup.
+    ''' Nothing. If the call fails, the message is shown and strCtaM123 is set to Nothing.
     ''' </summary>
     Private Sub Leer_NomCta()
 
@@ -1000,6 +1000,7 @@ Public Class frmDot_AltaZona
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
             strCtaM123 = cmdNomCta.ExecuteScalar
         Catch exc As Exception
+            strCtaM123 = Nothing
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdNomCta.Dispose()
@@ -1025,11 +1026,12 @@ Public Class frmDot_AltaZona
                 bolExisteNivInf = True
             End If
         Catch exc As Exception
+            bolExisteNivInf = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -1086,9 +1088,9 @@ Public Class frmDot_AltaZona
     End Sub
     Private Function ValidaCtaContab() As Boolean
 
-        ' Only the first three segments are joined, so the length here is 4, 9 or 14, e.g. "1105
-        ' 0001 0002". Trim drops the separators left by empty boxes.
-        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text).Trim
+        ' The four segments are joined, so the length here is 4, 9, 14 or 19, e.g. "1105 0001
+        ' 0002". Trim drops the separators left by empty boxes.
+        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayor()
