@@ -227,4 +227,21 @@ Module Module1
         claRegSeg.Actividad = strActividad.Trim
         claRegSeg.Registra_Seguridad()
     End Sub
+
+    ''' <summary>
+    ''' Encloses in brackets the wildcards and brackets that a LIKE filter would otherwise read as a
+    ''' pattern, so "50% desc" matches literally. Wildcards at the start stay wildcards.
+    ''' </summary>
+    Public Function EscapaLike(ByVal strValor As String) As String
+        Dim intIni As Integer = strValor.Length - strValor.TrimStart("*"c, "%"c).Length
+        Dim sbValor As New System.Text.StringBuilder(strValor.Substring(0, intIni))
+        For Each chrValor As Char In strValor.Substring(intIni)
+            If chrValor = "*"c OrElse chrValor = "%"c OrElse chrValor = "["c OrElse chrValor = "]"c Then
+                sbValor.Append("[").Append(chrValor).Append("]")
+            Else
+                sbValor.Append(chrValor)
+            End If
+        Next
+        Return sbValor.ToString
+    End Function
 End Module

@@ -88,6 +88,7 @@ Public Class frmDot_CatCtaDesMay
                     Registra_seguridad()
 
                 Catch eR As System.Exception
+                    MessageBox.Show("Error al imprimir: " & eR.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
 
                 End Try
                 Cursor.Current = Cursors.Default
@@ -140,8 +141,8 @@ Public Class frmDot_CatCtaDesMay
 
         ' The appended "*" makes these prefix matches, and PreparaStr doubles apostrophes so typed
         ' text cannot break the filter expression.
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(EscapaLike(txtCta.Text) & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"
         strFilRes = "(aRub = '4' OR aRub = '5')"
 
