@@ -71,6 +71,8 @@ Public Class frmDot_ConsultaCec
                     strActividad = "Reporte: Centros de costo."
                     Registra_seguridad()
                 Catch Kiev As Exception
+                    MessageBox.Show("Error al imprimir reporte: " & Err.Number & " " & Err.Description, _
+                    "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Select
@@ -112,7 +114,7 @@ Public Class frmDot_ConsultaCec
     Private Sub Ejecuta_Proceso()
         ' Prefix match on the typed text. For example, O'Re becomes (aNom LIKE 'O''Re*'). Trailing
         ' spaces are trimmed away.
-        strFilNombre = "(aNom LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFiltro = ""
         If Me.txtNombre.Text <> "" Then
             strFiltro = strFilNombre
