@@ -54,8 +54,13 @@ Public Class frmDot_ConsultaCiudades
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 1
                 Try
-                    Asigna_campos()
-                    Me.Close()
+                    If davCiudades.Count = 0 Then
+                        intMensaje = 1
+                        Exhibe_mensaje()
+                    Else
+                        Asigna_campos()
+                        Me.Close()
+                    End If
                 Catch ExcepcionManejada As Exception
                 End Try
             Case 3
@@ -72,6 +77,7 @@ Public Class frmDot_ConsultaCiudades
                     strActividad = "Reporte: Catálogo de ciudades"
                     Call Registra_seguridad()
                 Catch ExcepcionManejada As Exception
+                    MessageBox.Show(ExcepcionManejada.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub
