@@ -202,7 +202,7 @@ Partial Public Class frmDot_ConsultaDocs
                             modFiltros = modFiltros & ",  Saldo " & cmbSigno.Text & " " & Format(CDec(txtImp.Text), "#,##0.00")
                         End If
                     End If
-                    modFiltros = modFiltros & ",  " & modClavePrv & " " & strNomPrv
+                    modFiltros = modFiltros & ",  " & modClavePrv & " " & lblNomPrv.Text.Trim
                     modRep = 33
                     ' The report gets the view as it is now, with the current RowFilter applied.
                     modDataView = davDoc
@@ -228,7 +228,10 @@ Partial Public Class frmDot_ConsultaDocs
     Private Sub txtPag_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPag.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtPag.Text) = 0 Then Exit Sub
-            decPago = txtPag.Text
+            If Not Decimal.TryParse(txtPag.Text, decPago) OrElse decPago < 0 Then
+                txtPag.Focus()
+                Exit Sub
+            End If
             txtPag.Text = Format(decPago, "#,##0.00")
             If Mid(modVecCxp, 12, 1) = "1" Then
                 If decPago > CDec(lblSaldo.Text) Then
@@ -243,7 +246,13 @@ Partial Public Class frmDot_ConsultaDocs
                     Exit Sub
                 End If
             End If
-            If decPago > decFalta Then
+            Dim decAnt As Decimal = 0
+            Try
+                decAnt = CDec(dr2("aPago"))
+            Catch ex As Exception
+                decAnt = 0
+            End Try
+            If decPago > decFalta + decAnt Then
                 strMsg1 = Format(decPago, "#,##0.00").ToString
                 strMsg2 = Format(decFalta, "#,##0.00").ToString
                 strMsg3 = Format(CDec(lblImporte.Text), "").ToString
@@ -264,7 +273,7 @@ Partial Public Class frmDot_ConsultaDocs
                 decTotal = 0
             End Try
             '
-            If decTotal + decPago > modDecImp Then
+            If decTotal - decAnt + decPago > modDecImp Then
                 MessageBox.Show("Los pagos exceden al importe", "Pago no autorizado", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtPag.Focus()
@@ -352,6 +361,11 @@ Partial Public Class frmDot_ConsultaDocs
         intCRI = grdDoc.CurrentRowIndex
         grdDoc.CurrentRowIndex = intCRI
         If davDoc.Count > 0 Then
+            Try
+                dr2 = davDoc.Item(grdDoc.CurrentRowIndex).Row
+            Catch ex As Exception
+                dr2 = Nothing
+            End Try
             '---
             Try
                 lblDoc.Text = davDoc.Item(grdDoc.CurrentRowIndex)("aDoc").ToString.Trim
@@ -564,6 +578,7 @@ Partial Public Class frmDot_ConsultaDocs
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _
         " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
         '---
+        strFilSal = ""
         If cmbSigno.SelectedIndex <> 0 Then
             If Len(txtImp.Text) <> 0 Then
                 strFilSal = "(aSal " & cmbSigno.Text & _
@@ -836,12 +851,12 @@ Partial Public Class frmDot_ConsultaDocs
     End Sub
 
     ''' <summary>
-    ''' Records the payment in the current view row. Then the detail panel is cleared and txtPag is
+    ''' Records the payment in the row chosen in grdDoc_Click. Then the detail panel is cleared and txtPag is
     ''' disabled until another row is clicked.
     ''' </summary>
     Private Sub Grabar_Pago()
         Try
-            davDoc.Item(grdDoc.CurrentRowIndex)("aPago") = decPago
+            dr2("aPago") = decPago
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
