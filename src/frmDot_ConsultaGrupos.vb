@@ -84,6 +84,7 @@ Public Class frmDot_ConsultaGrupos
                     strActividad = "Reporte: Grupos."
                     Registra_seguridad()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -124,7 +125,7 @@ Public Class frmDot_ConsultaGrupos
     Private Sub Ejecuta_Proceso()
         ' The typed text plus a trailing "*" becomes a prefix match, e.g. "Pro" gives "(aDes LIKE
         ' 'Pro*')". Because the "*" is added first, PreparaStr never gets an empty string here.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then
