@@ -177,7 +177,7 @@ Partial Public Class frmDot_ConsultaProveedores
                     strActividad = "Reporte: Proveedores " & strMsg
                     Registra_seguridad()
                 Catch exc As Exception
-
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -444,7 +444,7 @@ Partial Public Class frmDot_ConsultaProveedores
         ' All three filter strings are built every time, but each is used only when its box is not
         ' empty. Every non-empty box counts, whatever its length or whether it was validated.
         ' Example: name "O'Brien" gives (aNom LIKE 'O''Brien*'), a prefix match in the DataView.
-        Me.strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        Me.strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         Me.strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' The selection key is a character position inside aSel. "005" gives (SUBSTRING(aSel,5,1)
         ' = '1'), which keeps rows whose fifth character of aSel is '1'.
@@ -468,7 +468,7 @@ Partial Public Class frmDot_ConsultaProveedores
         End If
 
         ' Filtro por seleccion
-        If Me.txtSel.Text <> "" Then
+        If Val(Me.txtSel.Text) > 0 Then
             If Me.strFiltro = "" Then
                 Me.strFiltro = strFilSel
             Else
@@ -608,7 +608,7 @@ Partial Public Class frmDot_ConsultaProveedores
             ' Cerrar el objeto adapter
             dapGpo.Dispose()
             ' Cerrar el objeto reader
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             ' Cerrar la conexion
             cnnBDOpeGpo.Close()
             ' Liberar el objeto de conexion
@@ -657,7 +657,7 @@ Partial Public Class frmDot_ConsultaProveedores
             ' Cerrar el objeto adapter
             dapSel.Dispose()
             ' Cerrar el objeto reader
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             ' Cerrar la conexion
             cnnBDOpeSel.Close()
             ' Liberar el objeto de conexion
@@ -856,7 +856,7 @@ Partial Public Class frmDot_ConsultaProveedores
             ' Cerrar el objeto adapter
             dapGpo.Dispose()
             ' Cerrar el objeto reader
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             ' Cerrar la conexion
             cnnBDOpe.Close()
             ' Liberar el objeto de conexion
