@@ -91,6 +91,7 @@ Public Class frmDot_ConsultaSelecciones
                     ' print is not logged.
                     Call Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -137,7 +138,7 @@ Public Class frmDot_ConsultaSelecciones
         ' The trailing asterisk makes this a prefix match on the view, and doubled quotes keep an
         ' apostrophe from ending the literal. For example, "O'Re" becomes (aDes LIKE 'O''Re*').
         ' Trim also drops leading spaces that were typed.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         strFiltro = ""
         If txtNombre.Text <> "" Then
