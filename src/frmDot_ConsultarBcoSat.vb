@@ -80,6 +80,7 @@ Public Class frmDot_ConsultarBcoSat
                     strActividad = "Reporte: Catálogo de Bancos SAT."
                     Registra_seguridad()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Select
@@ -122,7 +123,7 @@ Public Class frmDot_ConsultarBcoSat
     Private Sub Ejecuta_Proceso()
         ' The trailing "*" makes this a prefix match, and quotes are doubled. For example, O'Ban
         ' becomes (aNom LIKE 'O''Ban*').
-        strFilNombre = "(" & "aNom" & " LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
+        strFilNombre = "(" & "aNom" & " LIKE " & PreparaStr(EscapaLike(txtNombre.Text) + "*") & ")"
         strFiltro = ""
 
         ' Empty text clears the filter and shows every row.
