@@ -91,6 +91,7 @@ Public Class frmDot_ConsultarCatMon
                     Registra_seguridad()
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 'Cursor normal
@@ -144,7 +145,7 @@ Public Class frmDot_ConsultarCatMon
     Private Sub Ejecuta_Filtro()
         ' The trailing * makes it a prefix match, and PreparaStr doubles apostrophes so a quote
         ' typed by the user stays inside the literal, e.g. d'o gives (aDes LIKE 'd''o*').
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         'Limpia string
         strFiltro = ""
