@@ -68,6 +68,7 @@ Public Class frmDot_ConsultarCatSat
                     ' exception.
                     Call Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -108,8 +109,8 @@ Public Class frmDot_ConsultarCatSat
         End If
     End Sub
     Private Sub Ejecuta_Filtro()
-        ' This is a prefix match. With "ab" the filter is (aDes LIKE 'ab*').
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        ' This is a prefix match. With "ab" the filter is (TRIM(aDes) LIKE 'ab*').
+        strFilNombre = "(TRIM(aDes) LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         strFiltro = ""
 
