@@ -71,6 +71,7 @@ Public Class frmDot_ConsultarUsuarios
                     strActividad = "Reporte: Catálogo de usuarios"
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show("Error al imprimir reporte:" & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
