@@ -77,6 +77,8 @@ Partial Public Class frmDot_Factura
                     ErrorProv.SetError(txtTot, "")
 
                 Catch ex As Exception
+                    MessageBox.Show("No se pudo grabar el documento." & vbCr & ex.Message, "Error", _
+                        MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 4
                 Leer_Pag()
@@ -624,6 +626,7 @@ Partial Public Class frmDot_Factura
         modClavePrv = txtPrv.Text.Trim()
         modTipRep = 0
         frmD.ShowDialog()
+        frmD.Dispose()
 
         ' The document number is taken from modClaveDoc after the dialog closes.
         txtFac.Text = modClaveDoc
