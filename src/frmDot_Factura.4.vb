@@ -116,7 +116,7 @@ Partial Public Class frmDot_Factura
                   & " ,DotDoc_IvaNaIm10 = " + PreparaStr(decIvaNaIm10) _
                   & " ,DotDoc_VaIm0 = " + PreparaStr(decVaIm0) _
                   & " ,DotDoc_IvaIm0 = " + PreparaStr(decIvaIm0) _
-                  & " ,DotDoc_IvaNaIm0 = " + PreparaStr(decIvaNa0) _
+                  & " ,DotDoc_IvaNaIm0 = " + PreparaStr(decIvaNaIm0) _
                   & " ,DotDoc_VaImEx = " + PreparaStr(decVaImEx) _
                   & " ,DotDoc_IvaImEx = " + PreparaStr(decIvaImEx) _
                   & " ,DotDoc_IvaNaImEx = " + PreparaStr(decIvaNaImEx) _
@@ -369,14 +369,14 @@ Partial Public Class frmDot_Factura
                         End Try
                         txtVaEx.Text = Format(decVaImEx, "#,##0.00")
                         Try
-                            decIvaEx = CDec(darDoc.GetDecimal(33))
+                            decIvaImEx = CDec(darDoc.GetDecimal(33))
                         Catch exc As Exception
-                            decIvaEx = CDec(0)
+                            decIvaImEx = CDec(0)
                         End Try
                         Try
-                            decIvaNaEx = CDec(darDoc.GetDecimal(34))
+                            decIvaNaImEx = CDec(darDoc.GetDecimal(34))
                         Catch exc As Exception
-                            decIvaNaEx = CDec(0)
+                            decIvaNaImEx = CDec(0)
                         End Try
                     End If
 
@@ -464,7 +464,7 @@ Partial Public Class frmDot_Factura
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -505,7 +505,7 @@ Partial Public Class frmDot_Factura
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -713,7 +713,7 @@ Partial Public Class frmDot_Factura
         Finally
             cmdProv.Dispose()
             dapProv.Dispose()
-            darProv.Close()
+            If darProv IsNot Nothing Then darProv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
