@@ -233,9 +233,9 @@ Partial Public Class frmDot_Factura
                 If chkFlete.Checked = False Then
                     Inicializar_Valores()
                     decVa10 = (decTot - decVa0 - decVaEx) / (1 + (mIva1 / 100))
-                    ' Half a cent is added before rounding, so the base leans upward and the
-                    ' remainder tax absorbs the difference.
-                    decVa10 = Math.Round(decVa10 + 0.005, 2)
+                    ' The base is rounded to the cent and the remainder tax absorbs the
+                    ' difference.
+                    decVa10 = Math.Round(decVa10, 2)
                     txtVa10.Text = Format(decVa10, "#,##0.00")
                     decIva10 = decTot - decVa0 - decVaEx - decVa10
                     decIva10 = Math.Round(decIva10, 2)

@@ -87,7 +87,7 @@ Public Class PruebaCompras
         Dim frm As frmDot_Factura = Captura("80003", "5004", "1160")
         Assert.Equal({"1,000.00", "160.00", "1,160.00"}, {frm.txtVa15.Text, frm.txtIva15.Text, frm.lblTotTot.Text})
         frm.rad2.Checked = True
-        Assert.Equal({"", "1,074.08", "85.92", "1,160.00"}, {frm.txtVa15.Text, frm.txtVa10.Text, frm.txtIva10.Text, frm.lblTotTot.Text})
+        Assert.Equal({"", "1,074.07", "85.93", "1,160.00"}, {frm.txtVa15.Text, frm.txtVa10.Text, frm.txtIva10.Text, frm.lblTotTot.Text})
         frm.rad3.Checked = True
         Assert.Equal({"", "1,160.00", "1,160.00"}, {frm.txtVa10.Text, frm.txtVa0.Text, frm.lblTotTot.Text})
         frm.rad4.Checked = True
