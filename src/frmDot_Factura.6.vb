@@ -424,6 +424,7 @@ Partial Public Class frmDot_Factura
 #Region "SUB Leer_NomCta"
     Private Sub Leer_NomCta()
         Try
+            strCtaM123 = Nothing
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
@@ -465,9 +466,9 @@ Partial Public Class frmDot_Factura
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -490,11 +491,12 @@ Partial Public Class frmDot_Factura
                 bolExisteNivInf = True
             End If
         Catch exc As Exception
+            bolExisteNivInf = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
