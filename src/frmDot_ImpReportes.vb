@@ -35,6 +35,18 @@ Public Class frmDot_ImpReportes
 
     Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim intReporte As Integer = modRep
+        Dim rptActual As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(Me.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        Dim reportes() As CrystalDecisions.CrystalReports.Engine.ReportDocument = {cyrReporte1, cyrReporte3, cyrReporte4, cyrReporte33, cyrReporte6, cyrReporte8, cyrReporte41, cyrReporte51, cyrReporte55, cyrReporte60, cyrReporte90, cyrReporte91}
+        Me.CrystalReportViewer1.ReportSource = Nothing
+        ' DIOT, Cec and catalog reports are created per call and are reached only through the viewer.
+        If rptActual IsNot Nothing AndAlso Array.IndexOf(reportes, rptActual) < 0 Then
+            rptActual.Close()
+            rptActual.Dispose()
+        End If
+        For Each rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument In reportes
+            rpt.Close()
+            rpt.Dispose()
+        Next
     End Sub 'frmCnt_ImpReportes_Closed
 
     Private Sub ExhibeReporte()

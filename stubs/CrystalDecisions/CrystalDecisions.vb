@@ -18,6 +18,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub SetParameterValue(ByVal strNombre As String, ByVal objValor As Object)
             Parametros(strNombre) = objValor
         End Sub
+
+        ' Nothing to release: the stand-in makes no print job and no temporary file.
+        Public Sub Close()
+        End Sub
+
+        Public Sub Dispose()
+        End Sub
     End Class
 End Namespace
 
@@ -53,6 +60,7 @@ Namespace CrystalDecisions.Windows.Forms
             End Get
             Set(ByVal value As Object)
                 objReporte = value
+                If value Is Nothing Then txtParametros.Text = "" : grdDatos.DataSource = Nothing : Exit Property
                 Dim cyr As CrystalDecisions.CrystalReports.Engine.ReportDocument = value
                 Dim strTexto As String = cyr.GetType.Name
                 For Each par As KeyValuePair(Of String, Object) In cyr.Parametros
