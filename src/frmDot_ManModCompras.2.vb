@@ -63,7 +63,8 @@ Partial Public Class frmDot_ManModCompras
                     End If
 
                 Catch x As Exception
-
+                    MessageBox.Show("No se pudo grabar el documento " & txtFac.Text.Trim _
+                    & Chr(13) & x.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 4  '                                           Borrar el documento
@@ -692,6 +693,7 @@ Partial Public Class frmDot_ManModCompras
         modClavePrv = txtPrv.Text.Trim
         modTipRep = 0
         frmDot_ConsultarDocs.ShowDialog()
+        frmDot_ConsultarDocs.Dispose()
         txtFac.Text = modClaveDoc
 
         ' Leer documento
