@@ -175,14 +175,14 @@ Partial Public Class frmDot_ManModCompras
                         End Try
                         txtVaEx.Text = Format(decVaImEx, "#,##0.00")
                         Try
-                            decIvaEx = CDec(darDoc.GetDecimal(33))
+                            decIvaImEx = CDec(darDoc.GetDecimal(33))
                         Catch exc As Exception
-                            decIvaEx = CDec(0)
+                            decIvaImEx = CDec(0)
                         End Try
                         Try
-                            decIvaNaEx = CDec(darDoc.GetDecimal(34))
+                            decIvaNaImEx = CDec(darDoc.GetDecimal(34))
                         Catch exc As Exception
-                            decIvaNaEx = CDec(0)
+                            decIvaNaImEx = CDec(0)
                         End Try
                     End If
 
@@ -270,7 +270,7 @@ Partial Public Class frmDot_ManModCompras
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -311,7 +311,7 @@ Partial Public Class frmDot_ManModCompras
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -528,7 +528,7 @@ Partial Public Class frmDot_ManModCompras
         Finally
             cmdProv.Dispose()
             dapProv.Dispose()
-            darProv.Close()
+            If darProv IsNot Nothing Then darProv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
