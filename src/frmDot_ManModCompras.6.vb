@@ -244,14 +244,15 @@ Partial Public Class frmDot_ManModCompras
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString())
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
     End Sub
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             Me.cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
@@ -311,11 +312,12 @@ Partial Public Class frmDot_ManModCompras
                 bolExisteNivInf = True
             End If
         Catch exc As Exception
+            bolExisteNivInf = True
             MessageBox.Show(exc.Message.ToString())
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
