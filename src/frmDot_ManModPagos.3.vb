@@ -172,6 +172,7 @@ Partial Public Class frmDot_ManModPagos
                     Call Proceso_Cancelar()
                     Call Inicializar_saldos()
                 Catch Excep As Exception
+                    MessageBox.Show("No se pudo grabar el pago: " + Excep.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 4
                 ' strErp holds the origin of the loaded payment. Payments whose origin is "CHP" or
@@ -280,6 +281,7 @@ Partial Public Class frmDot_ManModPagos
         modClavePrv = txtPrv.Text.Trim
         modTipRep = 0
         _frmDot_ConsultarDocs.ShowDialog()
+        _frmDot_ConsultarDocs.Dispose()
         txtFac.Text = modClaveDoc
         Call Proceso_Fac()
         modCvePrv = ""
