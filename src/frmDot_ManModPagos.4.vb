@@ -250,9 +250,9 @@ Partial Public Class frmDot_ManModPagos
             MessageBox.Show(ex.Message.ToString)
         Finally
 
-            cmdDoc.Dispose()
+            If cmdDoc IsNot Nothing Then cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -318,9 +318,29 @@ Partial Public Class frmDot_ManModPagos
                         decVa0 = 0
                     End Try
                     Try
+                        decIva0 = darDoc.GetDecimal(13)
+                    Catch ex As Exception
+                        decIva0 = 0
+                    End Try
+                    Try
+                        decIvaNa0 = darDoc.GetDecimal(14)
+                    Catch ex As Exception
+                        decIvaNa0 = 0
+                    End Try
+                    Try
                         decVaEx = darDoc.GetDecimal(15)
                     Catch ex As Exception
                         decVaEx = 0
+                    End Try
+                    Try
+                        decIvaEx = darDoc.GetDecimal(16)
+                    Catch ex As Exception
+                        decIvaEx = 0
+                    End Try
+                    Try
+                        decIvaNaEx = darDoc.GetDecimal(17)
+                    Catch ex As Exception
+                        decIvaNaEx = 0
                     End Try
 
 
@@ -378,14 +398,14 @@ Partial Public Class frmDot_ManModPagos
                             decVaImEx = 0
                         End Try
                         Try
-                            decIvaEx = darDoc.GetDecimal(33)
+                            decIvaImEx = darDoc.GetDecimal(33)
                         Catch ex As Exception
-                            decIvaEx = 0
+                            decIvaImEx = 0
                         End Try
                         Try
-                            decIvaNaEx = darDoc.GetDecimal(34)
+                            decIvaNaImEx = darDoc.GetDecimal(34)
                         Catch ex As Exception
-                            decIvaNaEx = 0
+                            decIvaNaImEx = 0
                         End Try
 
                     End If
@@ -473,7 +493,7 @@ Partial Public Class frmDot_ManModPagos
 
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
