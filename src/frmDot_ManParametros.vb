@@ -104,6 +104,7 @@ Public Class frmDot_ManParametros
                     Call Registra_seguridad()                                       '++Vers 002
                     Me.Close()
                 Catch OBJExcepcion As Exception
+                    MessageBox.Show(OBJExcepcion.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub
@@ -224,8 +225,8 @@ Public Class frmDot_ManParametros
         End Try
     End Sub
     ''' <summary>
-    ''' Runs the SQL in strDatos against the Cnt connection. It reports its own errors and does not
-    ''' rethrow them.
+    ''' Runs the SQL in strDatos against the Cnt connection. Its errors are passed on to the
+    ''' caller.
     ''' </summary>
     Private Sub Actualiza_datosCnt()
         '/*****************************************************************************************************/
@@ -238,11 +239,11 @@ Public Class frmDot_ManParametros
             End With
 
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCnt)
-            cmdDatos.ExecuteNonQuery()
+            If cmdDatos.ExecuteNonQuery() = 0 Then Throw New Exception("No existe el registro a actualizar.")
 
 
         Catch objError As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -274,12 +275,12 @@ Public Class frmDot_ManParametros
 
             dapCnt.UpdateCommand = New SqlClient.SqlCommand(strPrm, cnnBDCnt)
             strDatos = strPrm
-            ' Errors in the update are shown inside Actualiza_datosCnt and not raised. Beep and
-            ' the caller's logging and Close run either way.
+            ' Errors in the update are raised to the caller, which shows them; Beep and the
+            ' caller's logging and Close are then skipped.
             Call Actualiza_datosCnt()           '++Vers 002
             Beep()
         Catch objError As Exception
-            MessageBox.Show(objError.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapCnt.Dispose()
         End Try
