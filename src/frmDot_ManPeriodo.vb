@@ -62,6 +62,8 @@ Partial Public Class frmDot_ManPeriodo
 
                 Catch err As Exception
 
+                    MessageBox.Show(err.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
                 End Try
 
         End Select
@@ -202,10 +204,10 @@ Partial Public Class frmDot_ManPeriodo
             cnnBDOpe.Open()
 
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
-            cmdDatos.ExecuteNonQuery()
+            If cmdDatos.ExecuteNonQuery() = 0 Then Throw New Exception("No existe el registro a actualizar.")
 
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err().Number & " " + Err().Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -232,7 +234,7 @@ Partial Public Class frmDot_ManPeriodo
 
         Catch err As Exception
 
-            MessageBox.Show(err.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
 
         Finally
             dapOpe.Dispose()
