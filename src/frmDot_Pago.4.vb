@@ -188,6 +188,7 @@ Partial Public Class frmDot_Pago
                     Proceso_Cancelar()
                     Inicializar_saldos()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                 End Try
             ' Button 4 does nothing here; the other handlers only switch its Enabled state.
@@ -231,6 +232,7 @@ Partial Public Class frmDot_Pago
         modClavePrv = txtPrv.Text.Trim
         modTipRep = 0
         pFrmDoc.ShowDialog()
+        pFrmDoc.Dispose()
         ' modClaveDoc holds the invoice picked in the dialog. Proceso_Fac then validates it like a
         ' typed invoice.
         txtFac.Text = modClaveDoc
@@ -327,6 +329,12 @@ Partial Public Class frmDot_Pago
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' A payment above the open balance shown in lblSal is rejected and focus stays on the
             ' amount.
+            If Not IsNumeric(txtTot.Text) Then
+                Beep()
+                ErrorProv.SetError(txtTot, "El monto de la operación no es válido")
+                txtTot.Focus()
+                Exit Sub
+            End If
             If CDec(txtTot.Text) > CDec(lblSal.Text) Then
                 Beep()
                 ErrorProv.SetError(txtTot, "El monto de la operación, es mayor al saldo del documento")
