@@ -44,12 +44,12 @@ Partial Public Class frmDot_Pago
                 " ,DotDoc_VaIm15 = " & PreparaStr(decVaIm15) & "" & _
                 " ,DotDoc_IvaIm15 = " & PreparaStr(decIvaIm15) & "" & _
                 " ,DotDoc_IvaNaIm15 = " & PreparaStr(decIvaNaIm15) & "" & _
-                " ,DotDoc_VaIm10 = " & PreparaStr(decVaIm0) & "" & _
-                " ,DotDoc_IvaIm10 = " & PreparaStr(decIvaIm0) & "" & _
-                " ,DotDoc_IvaNaIm10 = " & PreparaStr(decIvaNaIm0) & "" & _
+                " ,DotDoc_VaIm10 = " & PreparaStr(decVaIm10) & "" & _
+                " ,DotDoc_IvaIm10 = " & PreparaStr(decIvaIm10) & "" & _
+                " ,DotDoc_IvaNaIm10 = " & PreparaStr(decIvaNaIm10) & "" & _
                 " ,DotDoc_VaIm0 = " & PreparaStr(decVaIm0) & "" & _
                 " ,DotDoc_IvaIm0 = " & PreparaStr(decIvaIm0) & "" & _
-                " ,DotDoc_IvaNaIm0 = " & PreparaStr(decIvaNa0) & "" & _
+                " ,DotDoc_IvaNaIm0 = " & PreparaStr(decIvaNaIm0) & "" & _
                 " ,DotDoc_VaImEx = " & PreparaStr(decVaImEx) & "" & _
                 " ,DotDoc_IvaImEx = " & PreparaStr(decIvaImEx) & "" & _
                 " ,DotDoc_IvaNaImEx = " & PreparaStr(decIvaNaImEx) & "" & _
@@ -190,9 +190,9 @@ Partial Public Class frmDot_Pago
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdDoc.Dispose()
+            If cmdDoc IsNot Nothing Then cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
@@ -305,14 +305,14 @@ Partial Public Class frmDot_Pago
                             decVaImEx = 0
                         End Try
                         Try
-                            decIvaEx = darDoc.GetDecimal(33)
+                            decIvaImEx = darDoc.GetDecimal(33)
                         Catch ex As Exception
-                            decIvaEx = 0
+                            decIvaImEx = 0
                         End Try
                         Try
-                            decIvaNaEx = darDoc.GetDecimal(34)
+                            decIvaNaImEx = darDoc.GetDecimal(34)
                         Catch ex As Exception
-                            decIvaNaEx = 0
+                            decIvaNaImEx = 0
                         End Try
                     End If
 
@@ -385,7 +385,7 @@ Partial Public Class frmDot_Pago
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDDotDoc.Close()
             cnnBDDotDoc.Dispose()
         End Try
