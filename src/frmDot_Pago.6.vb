@@ -179,8 +179,8 @@ Partial Public Class frmDot_Pago
             System.Windows.Forms.MessageBox.Show(excErr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
 
         Finally
-            cmdDatos.Dispose()
-            darTemp.Close()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
         End Try
@@ -443,9 +443,9 @@ Partial Public Class frmDot_Pago
             MessageBox.Show(excErr.Message.ToString)
 
         Finally
-            cmdProv.Dispose()
+            If cmdProv IsNot Nothing Then cmdProv.Dispose()
             dapProv.Dispose()
-            darProv.Close()
+            If darProv IsNot Nothing Then darProv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
