@@ -283,9 +283,9 @@ Salir1:
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -293,6 +293,7 @@ Salir1:
 
     Private Sub Leer_NomCta()
         Try
+            strCtaM123 = Nothing
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
@@ -338,11 +339,12 @@ Salir1:
                 bolExisteNivInf = True
             End If
         Catch exc As Exception
+            bolExisteNivInf = True
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
