@@ -64,6 +64,7 @@ Public Class frmDot_ConsultarPaises
                     strActividad = "Reporte: Catálogo de paises"
                     Registra_seguridad()
                 Catch excError As Exception
+                    MessageBox.Show("Error al imprimir reporte: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub
@@ -106,7 +107,7 @@ Public Class frmDot_ConsultarPaises
         ' A DataView RowFilter, not SQL. PreparaStr doubles single quotes so a name like O'B gives
         ' (aNom LIKE 'O''B*'). The trailing * keeps the argument non-empty, so NULL is never
         ' produced here.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         ' An empty box clears the filter and shows every country.
         If txtNombre.Text <> "" Then strFiltro = strFilNombre
