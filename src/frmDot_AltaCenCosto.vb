@@ -7,7 +7,7 @@ Public Class frmDot_AltaCenCosto
     Private cnnBDCnt As New SqlClient.SqlConnection
     Private cmdCec As New SqlClient.SqlCommand
     Private darCec As SqlClient.SqlDataReader
-    Private bolExisteCec As Boolean
+    Private bolExisteCec, bolError As Boolean
     Private Respuesta
 
     Private Sub frmCnt_AltaCenCosto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -121,7 +121,7 @@ Public Class frmDot_AltaCenCosto
             strTipo = "A"
             strActividad = "Alta: Centro de costo, " & txtCve.Text & ", " & txtDesc.Text.Trim
         End If
-        Registra_seguridad()
+        If bolError = False Then Registra_seguridad()
         Beep()
         Proceso_cancelar()
     End Sub
@@ -141,7 +141,7 @@ Public Class frmDot_AltaCenCosto
             Actualiza_datos("DELETE FROM CntCec WHERE CntCec_Clave = @Clave")
             strTipo = "B"
             strActividad = "Baja: Centro de costo, " & txtCve.Text & ", " & txtDesc.Text.Trim
-            Registra_seguridad()
+            If bolError = False Then Registra_seguridad()
             Beep()
         End If
         Proceso_cancelar()
@@ -149,9 +149,10 @@ Public Class frmDot_AltaCenCosto
 
     ''' <summary>
     ''' Ejecuta strDatos en la contabilidad con la clave y el nombre como parámetros. Los errores se
-    ''' muestran y no se propagan.
+    ''' muestran, no se propagan y dejan bolError en True.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal strDatos As String)
+        bolError = False
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
@@ -160,6 +161,7 @@ Public Class frmDot_AltaCenCosto
             cmdDatos.Parameters.AddWithValue("@Nombre", txtDesc.Text.Trim)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolError = True
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cnnBDCnt.Close()
