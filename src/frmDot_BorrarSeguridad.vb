@@ -85,8 +85,8 @@ Public Class frmDot_BorrarSeguridad
                             " AND DotSeguridad_Fecha <= " & PreparaStr(strFecha2)
                         dapSeguridad.DeleteCommand = New SqlClient.SqlCommand(strSeguridad, cnnBDOpe)
                         strDatos = strSeguridad
-                        ' Actualiza_datos shows and swallows its own errors, so a failed DELETE
-                        ' does not reach the Catch below and the steps after it still run.
+                        ' Actualiza_datos passes its errors on, so a failed DELETE goes to the
+                        ' Catch below and the steps after it do not run.
                         Actualiza_datos()
 
                         ' The reseed must follow the DELETE and come before Registra_seguridad
@@ -148,7 +148,7 @@ Public Class frmDot_BorrarSeguridad
             MessageBox.Show(err.Message.ToString())
         Finally
             cmdSeguridad.Dispose()
-            darSeguridad.Close()
+            If darSeguridad IsNot Nothing Then darSeguridad.Close()
             cnnBDOpe2.Close()
             cnnBDOpe2.Dispose()
         End Try
@@ -187,8 +187,7 @@ Public Class frmDot_BorrarSeguridad
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number() & " " & Err.Description(), _
-            "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
