@@ -214,6 +214,7 @@ Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.W
                    strActividad = "Reporte: Proveedores " + strMsg
                    Registra_seguridad()
                Catch ex As Exception
+                   MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			End Try
 			Cursor.Current = Cursors.Default
 		Case 12		'Crear archivo txt
@@ -612,7 +613,7 @@ Private Sub Leer_Prv()
 		' Calcular_Diot opens one connection for every lookup, and SqlConnection allows only
 		' one open reader at a time unless MARS is enabled. The reader has to be closed before
 		' the next supplier is read.
-		darPrv.Close()
+		If darPrv IsNot Nothing Then darPrv.Close()
 	End Try
 End Sub
 
@@ -635,7 +636,7 @@ Private Sub Ejecuta_Proceso()
        ' PreparaStr doubles quotes, and "*" is the DataView LIKE wildcard, so "ab" gives "(aNom
        ' LIKE 'ab*')". With no name the filter is "" and the whole loaded month shows, since the
        ' query already limits rows to that month.
-       strFilNombre = "(aNom LIKE " + PreparaStr(txtNombre.Text & "*") + ")"
+       strFilNombre = "(aNom LIKE " + PreparaStr(EscapaLike(txtNombre.Text) & "*") + ")"
        strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
        strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
        strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND " + _

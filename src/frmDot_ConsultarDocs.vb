@@ -233,6 +233,7 @@ Public Class frmDot_ConsultarDocs
                     strActividad = "Reporte: Documentos " + strMsg
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 Cursor.Current = Cursors.Default
@@ -410,7 +411,7 @@ Public Class frmDot_ConsultarDocs
         Finally
             cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
         End Try
 
     End Sub
@@ -455,7 +456,7 @@ Public Class frmDot_ConsultarDocs
 
     Private Sub Ejecuta_Proceso()
         ' A trailing * makes this a prefix match: "ab" matches names starting with "ab".
-        strFilNombre = "(aNom LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aNom LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND aFec <= " + PreparaStr(dtpFechaFin.Value.ToShortDateString) + ")"

@@ -72,6 +72,7 @@ Public Class frmDot_ConsultarZonas
                     Registra_seguridad()
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Windows.Forms.Cursor.Current = Cursors.Default
         End Select
@@ -106,7 +107,7 @@ Public Class frmDot_ConsultarZonas
     Private Sub Ejecuta_Proceso()
         ' Prefix match with quotes doubled, e.g. Nor'te gives (aDes LIKE 'Nor''te*'). The appended
         ' "*" means PreparaStr never returns NULL here.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre
