@@ -337,7 +337,7 @@ Partial Public Class frmDot_ManModPagos
         Finally
             cmdProv.Dispose()
             dapProv.Dispose()
-            darProv.Close()
+            If darProv IsNot Nothing Then darProv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
