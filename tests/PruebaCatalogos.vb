@@ -26,6 +26,9 @@ Public Class PruebaCatalogos
         Dim intBitacora As Integer = Bitacora("Modificación: Ciudad, C91, Tepic, México")
         Dim frm As New frmDot_AltaCiudades
         frm.Show()
+        'Enter con la clave vacía la deja para escribirla
+        Tecla(frm, "txtClaveCiudad_KeyDown", Keys.Enter)
+        Assert.True(frm.txtClaveCiudad.Enabled)
         frm.txtClaveCiudad.Text = "C91"
         frm.cstrNombreCiudad.Text = "Tepic"
         frm.cstrNombreEstado.Text = "Nayarit"
@@ -154,12 +157,13 @@ Public Class PruebaCatalogos
                                                'Un clic en la rejilla vacía no falla
                                                f.txtNombre.Text = "ZZZ"
                                                Clic(f.grdConc)
-                                               f.txtNombre.Text = ""
+                                               f.txtNombre.Text = "Bancos nac"
                                                Dim davSat As DataView = f.grdConc.DataSource
                                                For intI As Integer = 0 To davSat.Count - 1
                                                    If davSat(intI)("aCve").ToString = "102.01" Then f.grdConc.CurrentRowIndex = intI
                                                Next
                                                Boton(f, 4)
+                                               If f.Visible Then f.Close()
                                            End Sub)
         ClicDerecho(frm.txtCodAgr)
         Assert.True(frm.cmsCatSat.Visible)

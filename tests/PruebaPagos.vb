@@ -79,6 +79,9 @@ Public Class PruebaPagos
         Factura("90602")
         Dim frm As frmDot_Pago = Captura("90602", "1200")
         Assert.Equal("El monto de la operación, es mayor al saldo del documento", frm.ErrorProv.GetError(frm.txtTot))
+        frm.txtTot.Text = "-"
+        Tecla(frm.txtTot)
+        Assert.Equal("El monto de la operación no es válido", frm.ErrorProv.GetError(frm.txtTot))
         Boton(frm, 2)
         Assert.Equal(0, CInt(Valor(modstrCnnBDDOT, "SELECT count(*) FROM DotDoc WHERE DotDoc_Prv = @p0 AND DotDoc_Tip = '1'", "90602")))
         Pago("90602", "DOT")

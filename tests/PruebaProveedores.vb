@@ -177,8 +177,15 @@ Public Class PruebaProveedores
         frm.txtGpo.Text = "991" : frm.CheckBox5.Checked = True
         Boton(frm, 10)
         Dim strRep As String = ""
+        Dim strCero As String = ""
         AlAbrir(Of frmDot_ConsultaProveedores)(Sub(f)
-                                                   f.txtNombre.Text = "PROVEEDOR CONSULTA 9"
+                                                   'La selección 0 no filtra
+                                                   Try
+                                                       f.txtSel.Text = "0" : f.txtNombre.Text = "PROVEEDOR CONSULTA 9"
+                                                       strCero = CType(f.grdPrv.DataSource, DataView).Count.ToString
+                                                   Catch ex As Exception
+                                                       strCero = ex.Message
+                                                   End Try
                                                    f.txtGpo.Text = "991" : f.txtSel.Text = "005"
                                                    Dim tmrRep = AlAbrir(Of frmDot_ImpReportes)(Sub(r) r.Close())
                                                    Boton(f, 6)
@@ -190,6 +197,7 @@ Public Class PruebaProveedores
         Assert.Equal("90006", frm.txtPrv.Text)
         Assert.Equal("PROVEEDOR CONSULTA 90006", frm.txtNom.Text)
         Assert.Equal("6|1|991|GRUPO PRUEBA|005|SELECCION 5", strRep)
+        Assert.Equal("2", strCero)
         modClaveZon = "991"
         AlAbrir(Of frmDot_ConsultarZonas)(Sub(f) f.Close())
         frm.mnuConZon.PerformClick()

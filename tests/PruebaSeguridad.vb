@@ -191,6 +191,8 @@ Public Class PruebaSeguridad
         Valor(modstrcnnBDCnt, "INSERT INTO CntCec VALUES ('071', 'PRUEBA SEG UNO'), ('072', 'PRUEBA SEG DOS')")
         Dim frm As New frmDot_ConsultaCec
         frm.Show()
+        frm.txtNombre.Text = "PRUEBA*SEG"
+        Assert.Equal("0", frm.lblReg.Text)
         frm.txtNombre.Text = "PRUEBA SEG"
         Assert.Equal("2", frm.lblReg.Text)
         Dim cyr As ReportDocument = Reporte(Sub() Boton(frm, 6))
@@ -263,6 +265,10 @@ Public Class PruebaSeguridad
         Assert.Equal("P7101  PROVEEDOR SEG", cyr.Parametros("Proveedor"))
         Paga(frm, 0, "")
         Assert.Equal("500.00", frm.lblTotal.Text)
+        'El pago de un renglón que ya lo tiene se corrige
+        Paga(frm, 0, "800")
+        Assert.Equal("400.00", frm.lblTotal.Text)
+        Paga(frm, 0, "700")
         Paga(frm, 1, "")
         Assert.Equal({"True", "PAGO F/ F-1_1, F-2_2, PROVEEDOR SEG"}, {modBanDoc, modConcepto})
         Assert.Equal(700D, CDec(modDavDoc(0)("aPago")))
@@ -274,6 +280,7 @@ Public Class PruebaSeguridad
         Dim frm As frmDot_ConsultaDocs = Documentos(600)
         Try
             modVecCxp = StrDup(12, "1")
+            Paga(frm, 0, "-")
             Paga(frm, 0, "800")
             Paga(frm, 0, "700")
         Finally
