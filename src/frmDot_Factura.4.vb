@@ -134,7 +134,7 @@ Partial Public Class frmDot_Factura
                 strTipo = "M"
                 strActividad = "Modificacion: Compra " & _
                 txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim & "  " & lblNomPrv.Text.Trim
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
             Else
                 strDot = "INSERT INTO DotDoc VALUES (" _
                   & PreparaStr(strClave) + "," _
@@ -186,7 +186,7 @@ Partial Public Class frmDot_Factura
                 strTipo = "A"
                 strActividad = "Alta: Compra " & _
                 txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim & "  " & lblNomPrv.Text.Trim
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -511,7 +511,10 @@ Partial Public Class frmDot_Factura
         End Try
     End Sub
 
+    Private bolError As Boolean
+
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDDot.ConnectionString = modstrCnnBDDOT
             cnnBDDot.Open()
@@ -519,8 +522,9 @@ Partial Public Class frmDot_Factura
             cmdDatos = New SqlCommand(strDatos, cnnBDDot)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
 
-            ' The error is only shown, so the caller gets no sign that the statement failed.
+            ' The error is only shown; bolError tells the caller that the statement failed.
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally

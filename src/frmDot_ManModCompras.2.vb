@@ -154,7 +154,7 @@ Partial Public Class frmDot_ManModCompras
                     & ", " & txtPrv.Text.Trim _
                     & "  " & lblNomPrv.Text.Trim
 
-        Call Registra_seguridad()
+        If bolError = False Then Call Registra_seguridad()
     End Sub
 
     Private Sub txtPrv_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrv.TextChanged

@@ -162,7 +162,7 @@ Partial Public Class frmDot_ManModCompras
                 Beep()
                 strTipo = "M"
                 strActividad = "Modificacion: Compra " & txtFac.Text.Trim() & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim() & "  " & lblNomPrv.Text.Trim()
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
             Else
                 strDot = "INSERT INTO DotDoc VALUES (" & _
                         PreparaStr(strClave) & "," & _
@@ -212,7 +212,7 @@ Partial Public Class frmDot_ManModCompras
                 Beep()
                 strTipo = "A"
                 strActividad = "Alta: Compra " & txtFac.Text.Trim() & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim() & "  " & lblNomPrv.Text.Trim()
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
             End If
         Catch eProceso As Exception
             MessageBox.Show(eProceso.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -317,7 +317,10 @@ Partial Public Class frmDot_ManModCompras
         End Try
     End Sub
 
+    Private bolError As Boolean
+
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDDot.ConnectionString = modstrCnnBDDOT
             cnnBDDot.Open()
@@ -325,8 +328,9 @@ Partial Public Class frmDot_ManModCompras
             cmdDatos = New SqlCommand(strDatos, cnnBDDot)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
 
-            ' The error is only shown, so the caller gets no sign that the statement failed.
+            ' The error is only shown; bolError tells the caller that the statement failed.
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally

@@ -683,7 +683,7 @@ Partial Public Class frmDot_ManModPagos
         Beep()
         strTipo = "B"
         strActividad = "Baja: Pago " + txtFac.Text.Trim + ", " + txtTot.Text.Trim + ", " + dtpFec.Value.ToShortDateString + ", " + txtPrv.Text.Trim + "  " + lblNomPrv.Text.Trim
-        Call Registra_seguridad()
+        If bolError = False Then Call Registra_seguridad()
     End Sub
     ''' <summary>
     ''' Leer_servidor must run first, because it fills modSvrSql and modPswSql. All three connection

@@ -96,7 +96,7 @@ Partial Public Class frmDot_ManModPagos
                 ' The log entry is written only after Actualiza_datos returns. An exception before
                 ' this line skips it.
                 strTipo = "M" : strActividad = "Modificacion: Pago " & txtFac.Text.Trim() & ", " & dtpFec.Value.ToShortDateString() & ", " & txtPrv.Text.Trim() & "  " & lblNomPrv.Text.Trim()
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
             Else
                 ' This INSERT is positional, so the values must follow the table's column order
                 ' exactly. Leer_Fac reads the same row by ordinal (6 for DotDoc_Va15, 21 and 22
@@ -146,7 +146,7 @@ Partial Public Class frmDot_ManModPagos
                 Beep()
                 ' As with the update, this entry is skipped if Actualiza_datos throws.
                 strTipo = "A" : strActividad = "Alta: Pago " & txtFac.Text.Trim() & ", " & dtpFec.Value.ToShortDateString() & ", " & txtPrv.Text.Trim() & "  " & lblNomPrv.Text.Trim()
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
 
 
             End If

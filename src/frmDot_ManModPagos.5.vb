@@ -6,17 +6,21 @@ Imports System.Data.SqlClient
 
 Partial Public Class frmDot_ManModPagos
     Inherits System.Windows.Forms.Form
+    Private bolError As Boolean
+
     ''' <summary>
     ''' strDatos must hold the statement before this is called. The connection is closed and
-    ''' disposed whether or not it succeeds.
+    ''' disposed whether or not it succeeds; bolError tells the caller that it failed.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDDot.ConnectionString = modstrCnnBDDOT
             cnnBDDot.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDDot)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -66,7 +66,7 @@ Partial Public Class frmDot_Pago
 
                 strTipo = "M"
                 strActividad = "Modificacion: Pago " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim & "  " & lblNomPrv.Text.Trim
-                Registra_seguridad()
+                If bolError = False Then Registra_seguridad()
                 Exit Sub
             End If
 
@@ -120,7 +120,7 @@ Partial Public Class frmDot_Pago
 
             strTipo = "A"
             strActividad = "Alta: Pago " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString & ", " & txtPrv.Text.Trim & "  " & lblNomPrv.Text.Trim
-            Registra_seguridad()
+            If bolError = False Then Registra_seguridad()
             Exit Sub
 
         Catch ex As Exception

@@ -15,7 +15,10 @@ Partial Public Class frmDot_Pago
 
 #Region "Metodos de Actualiza Datos"
 
+    Private bolError As Boolean
+
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             ' The connection string is set again on every call because Finally disposes the
             ' connection.
@@ -26,9 +29,9 @@ Partial Public Class frmDot_Pago
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolError = True
 
-            ' Errors are only shown and not rethrown, so the caller cannot tell whether strDatos
-            ' ran.
+            ' The error is only shown; bolError tells the caller that the statement failed.
             System.Windows.Forms.MessageBox.Show("Error al actualizar datos:" + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
 
         Finally
