@@ -34,7 +34,6 @@ Public Class frmDot_ImpReportes
     End Sub
 
     Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        Dim intReporte As Integer = modRep
         Dim rptActual As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(Me.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
         Dim reportes() As CrystalDecisions.CrystalReports.Engine.ReportDocument = {cyrReporte1, cyrReporte3, cyrReporte4, cyrReporte33, cyrReporte6, cyrReporte8, cyrReporte41, cyrReporte51, cyrReporte55, cyrReporte60, cyrReporte90, cyrReporte91}
         Me.CrystalReportViewer1.ReportSource = Nothing
