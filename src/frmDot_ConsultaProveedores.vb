@@ -526,9 +526,9 @@ Partial Public Class frmDot_ConsultaProveedores
             ' Lee los Prv
             ' Establecer cadena SQL
             strPrv = "SELECT * FROM vwPrv "
-            ' Abre el objeto DataAdapater
+            ' Abre el objeto DataAdapter
             dapPrv.SelectCommand = New SqlClient.SqlCommand(strPrv, cnnBDOpe)
-            ' Llenar el dastaset
+            ' Llenar el DataSet
             dasPrv = New DataSet()
             ' The table name must stay "tblPrv" to match DataGridTableStyle1.MappingName.
             ' Otherwise the grid ignores the styled columns (aCve, aRfc, aNom...).
@@ -678,9 +678,9 @@ Partial Public Class frmDot_ConsultaProveedores
             ' Lee los CdxIns
             ' Establecer cadena SQL
             strCdxIns = "SELECT * FROM vwIns "
-            ' Abre el objeto DataAdapater
+            ' Abre el objeto DataAdapter
             dapCdxIns.SelectCommand = New SqlClient.SqlCommand(strCdxIns, cnnBDOpeCdxIns)
-            ' Llenar el dastaset
+            ' Llenar el DataSet
             dasCdxIns = New DataSet()
             dapCdxIns.Fill(dasCdxIns, "tblCdxIns")
             ' Obtener la referencia de la tabla en el data set
@@ -761,7 +761,7 @@ Partial Public Class frmDot_ConsultaProveedores
             Dim imgFoto(fs.Length) As Byte                              ' Define una tabla en donde se va a almacenar el registro
             imgFoto = br.ReadBytes(Convert.ToInt32(fs.Length))          ' Leer el archivo y depositar en la tabla
             'buffer registro
-            dr1("aJpg") = imgFoto                                       ' Almacena el binario en el buffer del datasuit
+            dr1("aJpg") = imgFoto                                       ' Almacena el binario en el buffer del DataSet
         Catch ex As Exception
         Finally
             ' Cerrar el objeto de lectura binaria
