@@ -118,7 +118,7 @@ Module Module1
     Public modIntCon As Integer
     Public modAc As Integer
     Public mRep As Integer
-    Public modTca, mdblLic As Decimal
+    Public modTca, mdecLic As Decimal
     Public modMac As String
     Public modMaxSistemas As Integer = 50
     Public modNombreEmpresa, modNombreUsuario As String
@@ -176,7 +176,7 @@ Module Module1
         Public RegTem As String
     End Structure
     'Indicador que sirve para saber si hay error al enviar licencias por internet
-    Public mBolErrorSS As String
+    Public mstrErrorSS As String
     'Licencia por PC
     Structure RegistroLicPc
         Public RegLicPc As String

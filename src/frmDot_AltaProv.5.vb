@@ -213,7 +213,7 @@ Partial Public Class frmDot_AltaProv
                 If darZon.Read Then
                     Try
                         lblZon.Text = darZon.GetString(1).Trim
-                    Catch Exception As Exception
+                    Catch exc As Exception
                         lblZon.Text = ""
                     End Try
                     bolExisteZon = True

@@ -55,7 +55,7 @@ Public Class frmDot_ConsultaCec
                 Try
                     Asigna_campos()
                     Me.Close()
-                Catch Kiev As Exception
+                Catch ex As Exception
                 End Try
             Case 6 ' Imprimir
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -70,7 +70,7 @@ Public Class frmDot_ConsultaCec
                     strTipo = "R"
                     strActividad = "Reporte: Centros de costo."
                     Registra_seguridad()
-                Catch Kiev As Exception
+                Catch ex As Exception
                     MessageBox.Show("Error al imprimir reporte: " & Err.Number & " " & Err.Description, _
                     "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
@@ -159,7 +159,7 @@ Public Class frmDot_ConsultaCec
                     grdCec.Select(0)
                 End If
             End If
-        Catch Kiev As Exception
+        Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, _
             "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

@@ -70,7 +70,7 @@ Partial Public Class frmDot_ConsultaDocs
     Private intReg As Integer
     Private intDoc As Integer
     Private intDocX As Integer
-    Private intKont As Integer
+    Private intCont As Integer
     '---
     Private bolExistePrv As Boolean
     Private bLoad As Boolean
@@ -615,7 +615,7 @@ Partial Public Class frmDot_ConsultaDocs
     ''' </summary>
     Private Sub Define_strConcepto()
         strPrv = lblNomPrv.Text.Trim
-        intKont = 0
+        intCont = 0
         If davDoc.Count > 0 Then
             grdDoc.CurrentRowIndex = 0
         End If
@@ -627,8 +627,8 @@ Partial Public Class frmDot_ConsultaDocs
             decDeb = davDoc.Item(grdDoc.CurrentRowIndex)("aPago")
             strMsg1 = Format(decDeb, "#,##0.00").ToString
             If decDeb > 0 Then
-                intKont = intKont + 1
-                If intKont = 1 Then
+                intCont = intCont + 1
+                If intCont = 1 Then
                     strConcepto = strDoc.Trim & "_" & strNum
                 Else
                     strConcepto = strConcepto & ", " & strDoc.Trim & "_" & strNum
@@ -639,7 +639,7 @@ Partial Public Class frmDot_ConsultaDocs
         Next intI
         If davDoc.Count > 0 Then grdDoc.CurrentRowIndex = 0
         '
-        Select Case intKont
+        Select Case intCont
             Case 0
                 strConcepto = ""
             Case 1

@@ -81,8 +81,8 @@ Public Class frmDot_ConsultaSelecciones
                     ' The report gets the same filtered, sorted view shown on screen, so the
                     ' printout matches the grid.
                     modDataView = davSel
-                    Dim fbaLogo As New frmDot_ImpReportes
-                    fbaLogo.ShowDialog()
+                    Dim frmImpRep As New frmDot_ImpReportes
+                    frmImpRep.ShowDialog()
 
                     'Registra seguridad:
                     strTipo = "R"

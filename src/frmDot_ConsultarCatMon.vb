@@ -82,8 +82,8 @@ Public Class frmDot_ConsultarCatMon
                     ' The report receives the filtered view, so the printout lists only the rows
                     ' currently shown.
                     modDataView = davConc
-                    Dim frmDes3 As New frmDot_ImpReportes
-                    frmDes3.ShowDialog()
+                    Dim frmImpRep As New frmDot_ImpReportes
+                    frmImpRep.ShowDialog()
 
                     strTipo = "R"
                     strActividad = "Reporte: Catálogo de monedas SAT."

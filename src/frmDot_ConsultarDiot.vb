@@ -208,8 +208,8 @@ Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.W
 			Try
                    ' The report receives the view with the current name filter applied.
                    modDataView = davDot
-                   Dim conRep As New frmDot_ImpReportes
-                   conRep.ShowDialog()
+                   Dim frmImpRep As New frmDot_ImpReportes
+                   frmImpRep.ShowDialog()
                    strTipo = "R"
                    strActividad = "Reporte: Proveedores " + strMsg
                    Registra_seguridad()
@@ -755,10 +755,10 @@ End Sub
                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
            End If
            br = New BinaryReader(fs)
-           Dim w As Byte()
-           ReDim w(fs.Length)
-           w = br.ReadBytes(Convert.ToInt32(fs.Length))
-           dr1("aJpg") = w
+           Dim bytImagen As Byte()
+           ReDim bytImagen(fs.Length)
+           bytImagen = br.ReadBytes(Convert.ToInt32(fs.Length))
+           dr1("aJpg") = bytImagen
        Catch ex As Exception
        Finally
            br.Close()

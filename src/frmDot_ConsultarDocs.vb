@@ -611,9 +611,9 @@ Public Class frmDot_ConsultarDocs
                 fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
             End If
             br = New BinaryReader(fs)
-            Dim Imgenes(fs.Length) As Byte
-            Imgenes = br.ReadBytes(fs.Length)
-            dr1.Item("aJpg") = Imgenes
+            Dim bytImagen(fs.Length) As Byte
+            bytImagen = br.ReadBytes(fs.Length)
+            dr1.Item("aJpg") = bytImagen
         Catch ex As Exception
         Finally
             br.Close()

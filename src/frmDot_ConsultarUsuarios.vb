@@ -58,15 +58,15 @@ Public Class frmDot_ConsultarUsuarios
                 Catch ex As Exception
                 End Try
             Case 3
-                Dim frmT As frmDot_ImpReportes
+                Dim frmImpRep As frmDot_ImpReportes
                 Cursor.Current = Cursors.WaitCursor
                 Try
                     ' The report gets the same view as the grid, so the printout follows the
                     ' current sort.
                     modDataView = davUsuarios
                     modRep = 91
-                    frmT = New frmDot_ImpReportes
-                    frmT.ShowDialog()
+                    frmImpRep = New frmDot_ImpReportes
+                    frmImpRep.ShowDialog()
                     strTipo = "R"
                     strActividad = "Reporte: Catálogo de usuarios"
                     Registra_seguridad()

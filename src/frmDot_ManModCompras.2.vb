@@ -62,9 +62,9 @@ Partial Public Class frmDot_ManModCompras
 
                     End If
 
-                Catch x As Exception
+                Catch ex As Exception
                     MessageBox.Show("No se pudo grabar el documento " & txtFac.Text.Trim _
-                    & Chr(13) & x.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    & Chr(13) & ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 4  '                                           Borrar el documento
@@ -108,7 +108,7 @@ Partial Public Class frmDot_ManModCompras
                     Proceso_Cancelar()
                     Me.ErrorProv.SetError(Me.txtTot, "")
 
-                Catch a As Exception
+                Catch ex As Exception
 
                 End Try
         End Select

@@ -43,8 +43,8 @@ Partial Public Class frmDot_ManPeriodo
 
         ' Buttons 0 and 1 are separators, so index 2 is the Grabar button; reordering the toolbar
         ' buttons changes this index.
-        Dim intButon As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
-        Select Case intButon
+        Dim intBoton As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
+        Select Case intBoton
             Case 2
                 Try
                     Grabar_parametros()

@@ -219,8 +219,8 @@ Partial Public Class frmDot_Pago
 
     Private Sub mnuAltFac_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Cursor.Current = Cursors.WaitCursor
-        Dim pReporte As New frmDot_Factura
-        pReporte.ShowDialog()
+        Dim pFrmDoc As New frmDot_Factura
+        pFrmDoc.ShowDialog()
         Cursor.Current = Cursors.Default
     End Sub
 

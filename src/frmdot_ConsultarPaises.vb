@@ -56,8 +56,8 @@ Public Class frmDot_ConsultarPaises
                     modRep = 55
                     ' The filtered view is passed, so the report lists only the rows shown.
                     modDataView = davCiudades
-                    Dim frmForm As New frmDot_ImpReportes
-                    frmForm.ShowDialog()
+                    Dim frmImpRep As New frmDot_ImpReportes
+                    frmImpRep.ShowDialog()
                     ' The audit entry is written only after the report dialog returns without an
                     ' exception.
                     strTipo = "R"
