@@ -35,7 +35,7 @@ CREATE TABLE OpeSatBan (
     OpeSatBan_Nom varchar(80)
 );
 
--- 34 columns in the order of the INSERT in frmDot_AltaProv.5.vb; 24 is read with GetInt32, 25 with GetDecimal.
+-- 34 columns in the order of the INSERT in frmDot_AltaProv.Procesos.vb; 24 is read with GetInt32, 25 with GetDecimal.
 CREATE TABLE OpePrv (
     OpePrv_Cve varchar(5) PRIMARY KEY,
     OpePrv_Rfc varchar(15),
