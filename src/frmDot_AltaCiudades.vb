@@ -313,8 +313,6 @@ Public Class frmDot_AltaCiudades
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.Parameters.AddRange(lstParametros.ToArray)
             cmdDatos.ExecuteNonQuery()
-        Catch exc As Exception
-            Throw
         Finally
             ' Clearing the list here lets the next statement number its parameters from @p0 again.
             ' Leftover entries would shift the names away from the ones in the SQL text.

@@ -392,10 +392,8 @@ Public Class frmDot_AltaGrupo
             'Se carga el comando
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
-        Catch excError As Exception
-            ' The error is passed to the caller, which shows it and skips Registra_seguridad and
+            ' Errors are not caught here: the caller shows them and skips Registra_seguridad and
             ' Beep when the statement failed.
-            Throw
         Finally
             'Se cierran las conexiones
             cmdDatos.Dispose()

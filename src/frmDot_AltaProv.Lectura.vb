@@ -362,8 +362,6 @@ Partial Public Class frmDot_AltaProv
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()

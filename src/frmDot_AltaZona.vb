@@ -787,8 +787,6 @@ Public Class frmDot_AltaZona
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
-        Catch exc As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()

@@ -186,8 +186,6 @@ Public Class frmDot_BorrarSeguridad
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()

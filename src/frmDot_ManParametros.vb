@@ -242,8 +242,6 @@ Public Class frmDot_ManParametros
             If cmdDatos.ExecuteNonQuery() = 0 Then Throw New Exception("No existe el registro a actualizar.")
 
 
-        Catch objError As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -279,8 +277,6 @@ Public Class frmDot_ManParametros
             ' caller's logging and Close are then skipped.
             Call Actualiza_datosCnt()           '++Vers 002
             Beep()
-        Catch objError As Exception
-            Throw
         Finally
             dapCnt.Dispose()
         End Try

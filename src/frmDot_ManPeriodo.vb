@@ -206,8 +206,6 @@ Partial Public Class frmDot_ManPeriodo
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             If cmdDatos.ExecuteNonQuery() = 0 Then Throw New Exception("No existe el registro a actualizar.")
 
-        Catch ex As Exception
-            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -231,10 +229,6 @@ Partial Public Class frmDot_ManPeriodo
 
             modMesOpe = StrDup(2 - Len(modMesOpe.Trim), "0") & modMesOpe.Trim
             Beep()
-
-        Catch err As Exception
-
-            Throw
 
         Finally
             dapOpe.Dispose()
