@@ -269,8 +269,10 @@ End Sub
 
 Private Sub Exhibe_reporte()
        ' ChDir changes the working directory of the whole process, and both Dir and the editor
-       ' resolve the bare file name against it.
-       ChDir(Mid(CurDir(), 1, 2) + strPathDiot)
+       ' resolve the bare file name against it. Validar_CarpetaDiot gives the folder that
+       ' Crear_ArchivoTxt writes to (the server share for modCnx = 1) and creates it if missing.
+       Validar_CarpetaDiot()
+       ChDir(strPath)
        strRep = txtArch.Text.Trim() + ".txt"
        If Dir(strRep) = "" Then
            MessageBox.Show("No existe el reporte.." + strRep, "Comunicación remota", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -554,6 +556,10 @@ End Sub
 Private Sub Leer_Prv()
 	Try
 		bolExistePrv = False
+		' A key missing from OpePrv leaves the row with no type or operation, not the previous
+		' supplier's; the other values are only used for types "04" and "05".
+		strTte = ""
+		strTop = ""
 		strPrv = "SELECT * FROM OpePrv WHERE OpePrv_Cve = @Cve"
 		cmdPrv = New SqlCommand(strPrv, cnnBDOpePrv)
 		' A blank key is sent as NULL. Under the default ANSI_NULLS setting "= NULL" matches

@@ -377,6 +377,8 @@ Public Class frmDot_ConsultarDocs
     Private Sub Leer_Prv()
         Try
             bolExistePrv = False
+            ' A provider key missing from OpePrv gives an empty name, not the previous row's.
+            strNomPrv = ""
             strPrv = "SELECT * FROM OpePrv WHERE OpePrv_Cve = " + PreparaStr(strClavePrv)
             cmdPrv = New SqlCommand(strPrv, cnnBDOpePrv)
             dapPrv.SelectCommand = New SqlCommand(strPrv, cnnBDOpePrv)

@@ -206,7 +206,13 @@ Public Class PruebaCompras
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
+        'Pago de un proveedor que no está en OpePrv
+        Proveedor("80012", "85")
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = '80012'")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800125016', '1', '80012', '5016', '20260316', 700)")
         Dim strDir As String = CurDir()
+        'Sin la carpeta del archivo, Exhibir archivo avisa que no existe
+        If Directory.Exists(Path.Combine(Mid(strDir, 1, 2), "Diot")) Then Directory.Delete(Path.Combine(Mid(strDir, 1, 2), "Diot"), True)
 
         Dim frm As New frmDot_ConsultarDiot
         'El editor (programfiles\...\notepad.exe) se sustituye por uno que anota qué abrió y dónde
@@ -219,6 +225,11 @@ Public Class PruebaCompras
         frm.Show()
         frm.cmbMes.SelectedIndex = 2
         Assert.Equal(2, CType(frm.grdDot.DataSource, DataView).Table.Select("aPrv IN ('80008', '80009')").Length)
+        Dim rowSinPrv As DataRow = CType(frm.grdDot.DataSource, DataView).Table.Select("aPrv = '80012'")(0)
+        Assert.Equal({"", "", "", ""}, {rowSinPrv("aNom").ToString, rowSinPrv("aTte").ToString, rowSinPrv("aTop").ToString, rowSinPrv("aRfc").ToString})
+        Boton(frm, 14)
+        ChDir(strDir)
+        Assert.Contains("No existe el reporte..Diot.txt", Mensajes)
         'Con el último renglón marcado, mayo (un renglón) y el clic en él no fallan
         Clic(frm.grdDot, CType(frm.grdDot.DataSource, DataView).Count - 1)
         frm.cmbMes.SelectedIndex = 4

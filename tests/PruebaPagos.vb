@@ -136,11 +136,17 @@ Public Class PruebaPagos
         Pago("90609", "DOT")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_Iva15, DotDoc_VaTot, DotDoc_IvaTot, DotDoc_Erp) " &
               "VALUES ('0906091002', '0', '90609', '1002', '20260311', 100, 16, 100, 16, 'DOT'), ('1906091002', '1', '90609', '1002', '20260321', 100, 16, 100, 16, 'DOT')")
+        'y un pago de un proveedor que no está en OpePrv
+        Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = '90698'")
+        Valor(modstrCnnBDDOT, "DELETE FROM DotDoc WHERE DotDoc_Prv = '90698'")
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1906981003', '1', '90698', '1003', '20260323', 100)")
         Dim strMarcado As String = ""
+        Dim strNomSinPrv As String = Nothing
         modCvePrv = ""
         Dim frm As New frmDot_ManModPagos
         frm.Show()
         AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC)
+                                              strNomSinPrv = CType(frmC.grdDot.DataSource, DataView).Table.Select("aPrv = '90698'")(0)("aNom").ToString
                                               frmC.txtNombre.Text = strNom
                                               Dim davPag As DataView = frmC.grdDot.DataSource
                                               For intI As Integer = 0 To davPag.Count - 1
@@ -150,6 +156,7 @@ Public Class PruebaPagos
                                           End Sub)
         Boton(frm, 10)
         Assert.Equal(strMarcado, frm.txtFac.Text)
+        Assert.Equal("", strNomSinPrv)
         Boton(frm, 6)
         AlAbrir(Of frmDot_ConsultarDocs)(Sub(frmC) frmC.Close())
         Boton(frm, 10)
