@@ -685,10 +685,12 @@ Private Sub Exhibe_grid()
            strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
            strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND " + _
                            "aFec <= " + PreparaStr(dtpFechaFin.Value.ToShortDateString) + ")"
-           strDot = "SELECT * FROM vwDiot WHERE aMes = @Mes"
+           strDot = "SELECT * FROM vwDiot WHERE aMes = @Mes AND aAno = @Ano"
            dapDot.SelectCommand = New SqlCommand(strDot, cnnBDDot)
-           ' The list holds January to December in order, so index 3 is sent as "4".
+           ' The list holds January to December in order, so index 3 is sent as "4". BDDot keeps
+           ' every year, so the month is taken from the year of operation.
            dapDot.SelectCommand.Parameters.AddWithValue("@Mes", (cmbMes.SelectedIndex + 1).ToString)
+           dapDot.SelectCommand.Parameters.AddWithValue("@Ano", modAno)
 		dasDot = New DataSet
 		dapDot.Fill(dasDot, "tabDot")
 		datDot = dasDot.Tables("tabDot")

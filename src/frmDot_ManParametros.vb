@@ -95,7 +95,7 @@ Public Class frmDot_ManParametros
                 Try
                     ' If a box holds text that CDec cannot convert, Grabar_parametros throws
                     ' before its own Try. The Catch below then receives it, so nothing is saved or
-                    ' logged and the form stays open.
+                    ' logged, the form stays open and the rates in use are read back from the table.
                     Grabar_parametros()                                             '++Vers 002
                     strTipo = "M"
                     ' Logs the values just parsed from txtIva0 and txtIva1, which is why this runs
@@ -105,6 +105,7 @@ Public Class frmDot_ManParametros
                     Me.Close()
                 Catch OBJExcepcion As Exception
                     MessageBox.Show(OBJExcepcion.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Leer_Parametros()
                 End Try
         End Select
     End Sub

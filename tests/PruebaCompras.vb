@@ -206,6 +206,8 @@ Public Class PruebaCompras
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085009', '1', '80008', '5009', '20260310', 1000.40, 40)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15, DotDoc_IvaRet) VALUES ('1800085010', '0', '80008', '5010', '20260320', 500, 0)")
         Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_VaIm15, DotDoc_VaImEx) VALUES ('1800095011', '1', '80009', '5011', '20260315', 2000, 300)")
+        'Un pago de marzo de otro año no entra en la DIOT de 2026
+        Valor(modstrCnnBDDOT, "INSERT INTO DotDoc (DotDoc_Cve, DotDoc_Tip, DotDoc_Prv, DotDoc_Doc, DotDoc_Fec, DotDoc_Va15) VALUES ('1800085017', '1', '80008', '5017', '20250310', 900)")
         'Pago de un proveedor que no está en OpePrv
         Proveedor("80012", "85")
         Valor(modstrCnnBDOpe, "DELETE FROM OpePrv WHERE OpePrv_Cve = '80012'")

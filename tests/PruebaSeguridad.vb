@@ -158,6 +158,8 @@ Public Class PruebaSeguridad
             Boton(frm, 2)
             Assert.True(frm.Visible)
             Assert.Equal(9D, CDec(Valor(modstrcnnBDCnt, "SELECT CntPrm_Iva1 FROM CntPrm WHERE CntPrm_Cve = '0001'")))
+            'y la tasa en uso sigue siendo la grabada
+            Assert.Equal(9D, mIva1)
         Finally
             Valor(modstrcnnBDCnt, "UPDATE CntPrm SET CntPrm_Iva0 = @p0, CntPrm_Iva1 = @p1 WHERE CntPrm_Cve = '0001'", CDec(strIva0), CDec(strIva1))
             Conexiones_Ano()
